@@ -1,0 +1,55 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents cMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mEdit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mDelete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutPAPalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLoadfromFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents cmbbank As System.Windows.Forms.ComboBox
+    Friend WithEvents btnLoadBank As System.Windows.Forms.Button
+    Friend WithEvents lblbank As System.Windows.Forms.Label
+    Friend WithEvents btnBankNew As System.Windows.Forms.Button
+    Friend WithEvents footer As System.Windows.Forms.Panel
+    Friend WithEvents lblPatch As System.Windows.Forms.Label
+    Friend WithEvents btnCancelEdit As System.Windows.Forms.Button
+    Friend WithEvents CutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SwapToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PasteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SaveSnapshotToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnsave As System.Windows.Forms.Button
+    Friend WithEvents btnbDump As System.Windows.Forms.Button
+    Friend WithEvents btnbSend As System.Windows.Forms.Button
+    Friend WithEvents bprogress As System.Windows.Forms.ProgressBar
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents bnkdel As System.Windows.Forms.Button
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents brandom As Button
+    Friend WithEvents pcontainer As Panel
+    Friend WithEvents cbxbuffer As CheckBox
+    Friend WithEvents cbxrename As CheckBox
+    Friend WithEvents CbxWrite As CheckBox
+    Friend WithEvents Label5 As Label
+    Friend WithEvents Label4 As Label
+    Friend WithEvents FLP As FlowLayoutPanel
+    Friend WithEvents uRandom As CheckBox
+    Friend WithEvents arpOff As CheckBox
+    Friend WithEvents GenerateRandomPatchToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents EditPatchToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents header As System.Windows.Forms.Panel
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox3 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox4 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox5 As System.Windows.Forms.CheckBox
+End Class
