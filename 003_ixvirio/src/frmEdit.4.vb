@@ -307,6 +307,9 @@ Partial Public Class frmEdit
         End If
 
     End Sub
+    Sub processPulseShortMessage(e As ShortMsgReceivedEventArgs)
+        processRemoteCC(toMidiMsg(e))
+    End Sub
     Sub processRemoteCC(e As MidiMsg)
         Try
             ' 176 (0xB0) is the MIDI control-change status; every other message is ignored.

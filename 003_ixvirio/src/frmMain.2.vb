@@ -423,7 +423,7 @@ Partial Public Class frmMain
         NewName = Trim(NewName) & StrDup(14 - NL, Chr(32))
         ' Both file forms are checked, the plain name and the numbered one, e.g. i = 7 gives "007.
         ' NAME".
-        If File.Exists(appRoot & "\banks\" & _currentLoadedBank & "\" & alpha2Filename(NewName)) Or File.Exists(appRoot & "\banks\" & _currentLoadedBank & "\" & Format(i, "000") & ". " & alpha2Filename(NewName)) Then
+        If File.Exists(appRoot & "\Banks\" & _currentLoadedBank & "\" & alpha2Filename(NewName)) Or File.Exists(appRoot & "\Banks\" & _currentLoadedBank & "\" & Format(i, "000") & ". " & alpha2Filename(NewName)) Then
             MsgBox("Another file already exists with this filename)")
             Exit Sub
         End If
@@ -614,6 +614,13 @@ Partial Public Class frmMain
             End If
             Debug.Print("received volume pulse cc on main")
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Input 2's short messages go to the trigger map on the UI thread, so a mapped patch plays.
+    ''' </summary>
+    Public Sub processShortMessage(ByVal e As ShortMsgReceivedEventArgs)
+        BeginInvoke(New Action(Of MidiMsg)(AddressOf tMap.HandleMidiEvent), toMidiMsg(e))
     End Sub
 
     Public Sub LockPanels(ByVal locked As Boolean, Optional ByVal lockedmessage As String = "")

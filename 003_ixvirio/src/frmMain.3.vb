@@ -202,7 +202,7 @@ Partial Public Class frmMain
         ' runs.
         If _currentLoadedBank.ToLower = "snapshots" Then
             Dim fname As String = Pulse.alpha2Filename(BNK.Patches(buttonId - 1).Name)
-            Dim fpath As String = appRoot & "\banks\snapshots\" & fname & ".syx"
+            Dim fpath As String = appRoot & "\Banks\Snapshots\" & fname & ".syx"
             Debug.WriteLine(fpath)
             Try
                 My.Computer.FileSystem.DeleteFile(fpath)
@@ -240,7 +240,7 @@ Partial Public Class frmMain
         cmbBrowser.Items.Add("ALL")
 
         For Each s As String In strdirs
-            Dim dirn As String = s.Substring(s.LastIndexOf("\") + 1)
+            Dim dirn As String = IO.Path.GetFileName(s)
             cmbBrowser.Items.Add(dirn)
             ' The download folder appears in the browser list but never as a bank to load.
             If dirn <> My.Resources.DOWNLOADBANK Then
@@ -314,7 +314,7 @@ Partial Public Class frmMain
             ' asks again; an invalid or one-character name stops.
             If bname = "" Then Exit Sub
             If bname.Length > 1 And Pulse.isValidFileName(bname) Then
-                Dim bankdir As String = appRoot & "\banks\" & bname
+                Dim bankdir As String = appRoot & "\Banks\" & bname
                 If IO.Directory.Exists(bankdir) Then
                     MsgBox("Error! Another bank with Same Name Already Exists")
                 Else
@@ -344,7 +344,7 @@ Partial Public Class frmMain
 
         ' Files are sorted by name to fix slot order. Only the first 499 are loaded, numbered from
         ' 1; slots past the file count are not touched here.
-        Dim filelist As List(Of String) = IO.Directory.EnumerateFiles(appRoot & "\banks\" & cmbbank.Items(cmbbank.SelectedIndex)).ToList
+        Dim filelist As List(Of String) = IO.Directory.EnumerateFiles(appRoot & "\Banks\" & cmbbank.Items(cmbbank.SelectedIndex)).ToList
         Dim i As Integer = 0
         setProg(i)
         filelist.Sort()
@@ -699,7 +699,7 @@ Partial Public Class frmMain
 
     Sub removebank(ByVal bnkname As String, Optional ByVal ask As Boolean = True)
 
-        Dim bankdir As String = appRoot & "\banks\" & bnkname
+        Dim bankdir As String = appRoot & "\Banks\" & bnkname
         If IO.Directory.Exists(bankdir) Then
 
             ' The factory bank is protected even when ask is False. Delete with True removes the

@@ -182,4 +182,18 @@ Partial Public Class frmTrigger
     End Sub
 
     Public Delegate Sub SetLearnedCallback(ByVal e As MidiServices.ShortMsgReceivedEventArgs)
+
+    ''' <summary>
+    ''' A learnt message fills the editor and ends learning; with QuickLearn on it is saved at once.
+    ''' </summary>
+    Public Sub incoming(ByVal e As MidiServices.ShortMsgReceivedEventArgs)
+        If InvokeRequired Then
+            BeginInvoke(New SetLearnedCallback(AddressOf incoming), e)
+            Exit Sub
+        End If
+        msg = toMidiMsg(e)
+        stopCurrentRecording()
+        setEditor()
+        If My.Settings.AUTOLEARN Then SaveTrigger()
+    End Sub
 End Class

@@ -140,8 +140,8 @@ Partial Module mMain
         Dim msg As New ixvirio.MidiMsg
 
 
-        If Not Recording = enumerations.LearningModes.None And Not e.Msg = SystemMessageTypes.ActiveSensing Then
-            If e.Msg = SystemMessageTypes.TimingClock Then
+        If Not Recording = enumerations.LearningModes.None And Not e.Msg = SystemStatus.ActiveSensing Then
+            If e.Msg = SystemStatus.TimingClock Then
                 If Not UseMIn2() Then Exit Sub
 
                 If (mIN2.MidiClockEnabled) And Not My.Settings.THRU1 Then
