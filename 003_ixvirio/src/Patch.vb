@@ -152,7 +152,7 @@ Imports System.Windows.Forms
 
         Dim b As Byte()
         b = (My.Computer.FileSystem.ReadAllBytes(fileName))
-        fromByteArray(b, 1)
+        fromByteArray(b, Position)
 
     End Sub
 
@@ -180,7 +180,7 @@ Imports System.Windows.Forms
 
 
     Public Sub Init()
-        fromByteArray(Pulse._blank, 1)
+        fromByteArray(Pulse._blank.Clone, 1)
     End Sub
 
 

@@ -5,7 +5,8 @@ Imports MidiServices
 ''' </summary>
 Public Class frmIO
 
-    Private Sub frmIO_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmIO_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
+        If Not Visible Then Exit Sub
         fillPorts(cmbIn1, SystemInfo.MidiInputDevNames, midiInID)
         fillPorts(cmbIn2, SystemInfo.MidiInputDevNames, midiIn2ID)
         fillPorts(cmbOut1, SystemInfo.MidiOutputDevNames, midiOUT1ID)

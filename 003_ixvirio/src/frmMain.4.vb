@@ -644,6 +644,14 @@ Partial Public Class frmMain
 
     End Sub
 
+    Private Sub DrumMapsToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles DrumMapsToolStripMenuItem.Click
+        frmSyx.Show()
+    End Sub
+
+    Private Sub HelpTextToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles HelpTextToolStripMenuItem.Click
+        dlghelp.ShowDialog()
+    End Sub
+
     Private Sub HelpToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles HelpToolStripMenuItem.Click
 
         Process.Start(My.Resources.HELPURL)

@@ -30,9 +30,11 @@ Partial Class frmMain
         Me.ViewToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.BrowserToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PatchCenterToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.DrumMapsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
         Me.AboutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.HelpTextToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AboutPAPalToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CheckForUpdatesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.cMenu = New System.Windows.Forms.ContextMenuStrip(Me.components)
@@ -280,7 +282,7 @@ Partial Class frmMain
         '
         'ViewToolStripMenuItem
         '
-        Me.ViewToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BrowserToolStripMenuItem, Me.PatchCenterToolStripMenuItem})
+        Me.ViewToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BrowserToolStripMenuItem, Me.PatchCenterToolStripMenuItem, Me.DrumMapsToolStripMenuItem})
         Me.ViewToolStripMenuItem.Name = "ViewToolStripMenuItem"
         Me.ViewToolStripMenuItem.Size = New System.Drawing.Size(44, 20)
         Me.ViewToolStripMenuItem.Text = "&View"
@@ -300,6 +302,12 @@ Partial Class frmMain
         Me.PatchCenterToolStripMenuItem.Size = New System.Drawing.Size(164, 22)
         Me.PatchCenterToolStripMenuItem.Text = "Patch Central"
         '
+        'DrumMapsToolStripMenuItem
+        '
+        Me.DrumMapsToolStripMenuItem.Name = "DrumMapsToolStripMenuItem"
+        Me.DrumMapsToolStripMenuItem.Size = New System.Drawing.Size(164, 22)
+        Me.DrumMapsToolStripMenuItem.Text = "Drum Maps"
+        '
         'ToolStripMenuItem1
         '
         Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
@@ -307,7 +315,7 @@ Partial Class frmMain
         '
         'AboutToolStripMenuItem
         '
-        Me.AboutToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HelpToolStripMenuItem, Me.AboutPAPalToolStripMenuItem, Me.CheckForUpdatesToolStripMenuItem})
+        Me.AboutToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HelpToolStripMenuItem, Me.HelpTextToolStripMenuItem, Me.AboutPAPalToolStripMenuItem, Me.CheckForUpdatesToolStripMenuItem})
         Me.AboutToolStripMenuItem.Name = "AboutToolStripMenuItem"
         Me.AboutToolStripMenuItem.Size = New System.Drawing.Size(52, 20)
         Me.AboutToolStripMenuItem.Text = "About"
@@ -317,6 +325,12 @@ Partial Class frmMain
         Me.HelpToolStripMenuItem.Name = "HelpToolStripMenuItem"
         Me.HelpToolStripMenuItem.Size = New System.Drawing.Size(196, 22)
         Me.HelpToolStripMenuItem.Text = "Help"
+        '
+        'HelpTextToolStripMenuItem
+        '
+        Me.HelpTextToolStripMenuItem.Name = "HelpTextToolStripMenuItem"
+        Me.HelpTextToolStripMenuItem.Size = New System.Drawing.Size(196, 22)
+        Me.HelpTextToolStripMenuItem.Text = "Help Text"
         '
         'AboutPAPalToolStripMenuItem
         '
@@ -1620,4 +1634,6 @@ Partial Class frmMain
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents DrumMapsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpTextToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 End Class

@@ -3,7 +3,8 @@
 ''' </summary>
 Public Class frmProfile
 
-    Private Sub frmProfile_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmProfile_VisibleChanged(sender As Object, e As EventArgs) Handles MyBase.VisibleChanged
+        If Not Visible Then Exit Sub
         tEmail.Text = PROFILE.email
     End Sub
 

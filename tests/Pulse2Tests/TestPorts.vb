@@ -29,13 +29,4 @@ Public Module TestPorts
             f.Write(b, 0, b.Length)
         End Using
     End Sub
-
-    Public Function WaitFor(condition As Func(Of Boolean), Optional ms As Integer = 3000) As Boolean
-        Dim sw = Stopwatch.StartNew()
-        While sw.ElapsedMilliseconds < ms
-            If condition() Then Return True
-            Threading.Thread.Sleep(10)
-        End While
-        Return condition()
-    End Function
 End Module
