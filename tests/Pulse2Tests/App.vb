@@ -7,6 +7,8 @@ Imports ixvirio
 ''' </summary>
 Public Module App
     Private _main As frmMain
+    ''' <summary>The pads' names and categories, and the messages shown, as the program started.</summary>
+    Public StartPads, StartMessages, StartBanks As String()
 
     Public ReadOnly Property Banks As String
         Get
@@ -23,6 +25,9 @@ Public Module App
             _main = Global.ixvirio.My.MyProject.Forms.frmMain
             _main.Show()
             Pump(300)
+            StartPads = Pads().Select(Function(x) Trim(x.Name) & "/" & x.getCategoryName).ToArray()
+            StartMessages = Messages.ToArray()
+            StartBanks = _main.cmbbank.Items.Cast(Of String).ToArray()
             AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() Ui.Run(Sub() _main.Close())
         End If
         Return _main

@@ -14,6 +14,7 @@ Public Module Ui
     Private ReadOnly answers As New Queue(Of Object)
     Private ReadOnly jobs As New BlockingCollection(Of Action)
     Private ReadOnly handled As New HashSet(Of Form)
+    Private ReadOnly seen As New HashSet(Of Form)
     Private watcher As System.Windows.Forms.Timer
     Private ReadOnly worker As Thread = StartWorker()
 
@@ -82,9 +83,20 @@ Public Module Ui
     End Function
 
     Private Sub AnswerDialogs(sender As Object, e As EventArgs)
+        Try
+            AnswerOpenDialogs()
+        Catch ex As Exception
+            Console.WriteLine("Answering a dialog failed: " & ex.ToString())
+        End Try
+    End Sub
+
+    Private Sub AnswerOpenDialogs()
         handled.RemoveWhere(Function(f) Not f.Visible)
+        seen.RemoveWhere(Function(f) Not f.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Modal OrElse handled.Contains(f) OrElse Not f.Visible Then Continue For
+            ' A dialog is answered on the tick after it is first seen, once it takes input.
+            If seen.Add(f) Then Continue For
             handled.Add(f)
             Dim a As Object = If(answers.Count > 0, answers.Dequeue(), Nothing)
             Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
