@@ -161,7 +161,7 @@ Module Pulse
 
     Public Sub WritePreset(ByVal bankName As String, ByVal p As MidiMsg, Optional ByVal counter As Integer = -1, Optional ByVal autorename As Boolean = True)
         Dim name As String = getName(p)
-        Dim filename As String = alpha2Filename(name) & ".syx"
+        Dim filename As String = alpha2Filename(Trim(name)) & ".syx"
         If counter > 0 Then
             filename = Format(counter, "000") & " - " & filename
         End If

@@ -432,7 +432,7 @@ Partial Public Class frmMain
         inExtRequestMode = False
         mObj.Port = 1
 
-        If b.Count = 8 And b(3) = 127 & b(4) = 0 Then
+        If b.Count = 8 And b(5) = 127 And b(6) = 0 Then
             inExtRequestMode = True
             RemoveHandler mMain.syxMessage, AddressOf incoming
             AddHandler mMain.syxMessage, AddressOf incoming

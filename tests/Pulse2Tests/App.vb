@@ -20,6 +20,7 @@ Public Module App
     Public Function Main() As frmMain
         If _main Is Nothing Then
             Assert.True(Directory.Exists(TestPorts.Folder))
+            Synth.Start()
             WriteBank("Alpha", "BRIGHT LEAD", "DEEP BASS", "SOFT PAD")
             WriteBank("Beta", "ZAP FX", "KEYS ONE")
             _main = Global.ixvirio.My.MyProject.Forms.frmMain
@@ -90,6 +91,32 @@ Public Module App
         GetType(frmMain).GetMethod("ButtonDropped", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(_main,
             {Pads()(target - 1).getButton, New DragEventArgs(New DataObject(DataFormats.Text, data), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
     End Sub
+
+    ''' <summary>A key pressed on the main window, which previews keys.</summary>
+    Public Sub Key(k As Keys)
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(_main, {New KeyEventArgs(k)})
+    End Sub
+
+    ''' <summary>What reached the synth (out0) while an action ran, after a short wait.</summary>
+    Public Function Sent(action As Action, Optional port As String = "out0", Optional ms As Integer = 300) As Byte()
+        Dim start As Integer = PortBytes(port).Length
+        action()
+        Pump(ms)
+        Return BytesSince(port, start)
+    End Function
+
+    ''' <summary>The 137-byte dumps among bytes sent.</summary>
+    Public Function Dumps(bytes As Byte()) As List(Of Byte())
+        Dim found As New List(Of Byte())
+        For i As Integer = 0 To bytes.Length - 137
+            If bytes(i) = &HF0 AndAlso bytes(i + 4) = &H10 AndAlso bytes(i + 136) = &HF7 Then found.Add(bytes.Skip(i).Take(137).ToArray())
+        Next
+        Return found
+    End Function
+
+    Public Function DumpName(dump As Byte()) As String
+        Return Text.Encoding.ASCII.GetString(dump, 120, 14).Trim()
+    End Function
 
     Public Function Names(Optional count As Integer = 4) As String()
         Return Pads().Take(count).Select(Function(x) Trim(x.Name)).ToArray()
