@@ -39,7 +39,7 @@ Public Class MenuTests
                                                      io.cmbChannel.SelectedIndex = 2
                                                      io.cbxIn2.Checked = True
                                                      io.cmbIn2.SelectedIndex = 1
-                                                     io.OK_Button.PerformClick()
+                                                     Clicks.Click(io.OK_Button)
                                                  End Sub))
                    f.ToolStripMenuItem2.PerformClick()
                    Assert.Equal({"Stand-in MIDI In 1", "Stand-in MIDI In 2"}, listed)
@@ -53,7 +53,7 @@ Public Class MenuTests
                                                      Dim io = CType(d, frmIO)
                                                      io.cmbChannel.SelectedIndex = 0
                                                      io.cbxIn2.Checked = False
-                                                     io.OK_Button.PerformClick()
+                                                     Clicks.Click(io.OK_Button)
                                                  End Sub))
                    f.ToolStripMenuItem2.PerformClick()
                    Assert.Equal(0, Pulse.pulseChannel)
@@ -74,7 +74,7 @@ Public Class MenuTests
                    Assert.Equal("Pulse 2 Librarian Version 1.0.0.0 - DEMO", about)
                    Ui.Answer(New Action(Of Form)(Sub(d)
                                                      help = CType(d, dlghelp).RichTextBox1.Text
-                                                     CType(d, dlghelp).OK_Button.PerformClick()
+                                                     Clicks.Click(CType(d, dlghelp).OK_Button)
                                                  End Sub))
                    f.HelpTextToolStripMenuItem.PerformClick()
                    Assert.Contains("Learn Trigger", help)

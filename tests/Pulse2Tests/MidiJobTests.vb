@@ -22,7 +22,7 @@ Public Class MidiJobTests
                    Assert.StartsWith("Not Connected to pulse 2", Ui.LastMessage())
                    Synth.Start()
                    f.checkConnected()
-                   Assert.True(WaitFor(Function() mMain._connected))
+                   Assert.True(WaitFor(Function() mMain._connected), String.Join("|", Synth.Log))
                End Sub)
     End Sub
 
@@ -105,7 +105,7 @@ Public Class MidiJobTests
     Public Sub TheRandomizersSelectOrBuildASound()
         Ui.Run(Sub()
                    Dim f = App.Main()
-                   f.UseAdvancedRandomizerToolStripMenuItem.Checked = False
+                   f.UseAdvancedRandomizerToolStripMenuItem.Checked = True
                    f.UseAdvancedRandomizerToolStripMenuItem.PerformClick()
                    Dim sent = App.Sent(Sub() f.brandom.PerformClick(), ms:=500)
                    Assert.True(Has(sent, &HB0, 7, 0))

@@ -8,6 +8,7 @@ Public Module Synth
     Public Sub Start()
         If proc IsNot Nothing AndAlso Not proc.HasExited Then Return
         Directory.CreateDirectory(Sounds)
+        Dim lines As Integer = Log.Count
         Dim exe As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "..", "..", "..", "..", "..", "stubs", "pulse2", "bin", "Debug", "net48", "Pulse2.exe"))
         Dim info As New ProcessStartInfo("mono", """" & exe & """ """ & Sounds & """ 0") With {.UseShellExecute = False, .RedirectStandardOutput = True}
         info.EnvironmentVariables("WINMM_PORTS") = TestPorts.Folder
@@ -18,7 +19,7 @@ Public Module Synth
                                                  End SyncLock
                                              End Sub
         proc.BeginOutputReadLine()
-        Ui.WaitFor(Function() Log.Count > 0)
+        Ui.WaitFor(Function() Log.Count > lines)
         AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() [Stop]()
     End Sub
 

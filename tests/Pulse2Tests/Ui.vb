@@ -125,3 +125,10 @@ Public Module Ui
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) AllControls(x).Concat({x}))
     End Function
 End Module
+
+Public Module Clicks
+    ''' <summary>A click on a button of a dialog, raised as the button raises it.</summary>
+    Public Sub Click(b As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
+    End Sub
+End Module
