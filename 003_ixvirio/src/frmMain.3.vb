@@ -45,6 +45,12 @@ Partial Public Class frmMain
                 pos = pos + 1
             End While
         End Using
+        ' The file's messages go out through the send queue; the request gate stays shut meanwhile.
+        SyxReceived = False
+        While _syxqueue.Count > 0
+            processSendQueue()
+        End While
+        SyxReceived = True
     End Sub
 
     ''' <summary>

@@ -30,6 +30,24 @@ Public Class RulesTests
     End Sub
 
     <Fact>
+    Public Sub SysexTextParsesHexAndRejectsOtherText()
+        Assert.Equal(New Byte() {&HF0, &H7E, 0, &HF7}, mMain.getSyxfromString("F0 7E 00 F7"))
+        Assert.Throws(Of FormatException)(Function() mMain.getSyxfromString("F0 ZZ F7"))
+        Assert.Throws(Of ArgumentOutOfRangeException)(Function() mMain.getSyxfromString("F0  F7"))
+        Assert.Throws(Of OverflowException)(Function() mMain.getSyxfromString("F0 1FF F7"))
+    End Sub
+
+    <Fact>
+    Public Sub PatchSelectUsesBanksOf100()
+        Ui.Run(Sub()
+                   Dim f = App.Main()
+                   Dim sent = App.Sent(Sub() f.sendPatchSelect(258))
+                   Assert.Equal({&HB0, 0, 0, &HB0, 32, 2, &HC0, 58}, sent.Select(Function(b) CInt(b)))
+                   Assert.True(WaitFor(Function() Synth.Said("program change: sound 258")))
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub MidiMsgTextRoundTripAndBadText()
         Dim m As New MidiMsg
         m.shortMessage(&H91, &H90, 1, 60, 100, 2)
