@@ -1,10 +1,11 @@
 # make test: builds the winmm stand-in and the solution, then runs the tests under Mono and Xvfb.
-# make run: starts the Pulse 2 stand-in and the librarian on the winmm stand-in.
+# make run: starts the Pulse 2 and Patch Central stand-ins and the librarian on the winmm stand-in.
 RUNNER := $(HOME)/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
 export LD_LIBRARY_PATH := $(CURDIR)/stubs/winmm
 export MONO_IOMAP := all
 export WINMM_PORTS ?= /tmp/winmm-ports
 SOUNDS ?= $(HOME)/pulse2-sounds
+SITE ?= $(HOME)/patchcentral
 
 build: stubs/winmm/libwinmm.so
 	dotnet build Pulse2Librarian.sln
@@ -17,6 +18,7 @@ test: build
 
 run: build
 	mono stubs/pulse2/bin/Debug/net48/Pulse2.exe $(SOUNDS) & SYNTH=$$!; \
-	mono 003_ixvirio/src/bin/Debug/net48/ixvirio.exe; kill $$SYNTH
+	mono stubs/patchcentral/bin/Debug/net48/PatchCentral.exe $(SITE) & SITE=$$!; \
+	mono 003_ixvirio/src/bin/Debug/net48/ixvirio.exe; kill $$SYNTH $$SITE
 
 .PHONY: build test run

@@ -270,15 +270,18 @@ Partial Public Class frmEdit
         ' o1p, cmbCat and o1k serve only as type samples, so every knob, combo box and check box
         ' on the form is hooked.
         For Each k In GetAllControls(Me, o1p.GetType())
+            RemoveHandler k.valueChanged, AddressOf KnobValueChanged
             AddHandler k.valueChanged, AddressOf KnobValueChanged
 
         Next
 
         For Each cb As ComboBox In GetAllControls(Me, cmbCat.GetType())
+            RemoveHandler cb.SelectedIndexChanged, AddressOf ComboChanged
             AddHandler cb.SelectedIndexChanged, AddressOf ComboChanged
 
         Next
         For Each c In GetAllControls(Me, o1k.GetType())
+            RemoveHandler c.CheckedChanged, AddressOf CheckBboxChanged
             AddHandler c.CheckedChanged, AddressOf CheckBboxChanged
 
         Next
@@ -332,6 +335,7 @@ Partial Public Class frmEdit
                         ' from sending the change back to the instrument.
                         byPasstrigger = True
                         gVolume.Value = e.data2
+                        gVolume.Fire()
                         Return
                     End If
 
@@ -352,6 +356,7 @@ Partial Public Class frmEdit
                                 If isCenteredKnob(c.Name) Then val = val - 64
 
                                 CType(c, aKnob).Value = val
+                                CType(c, aKnob).Fire()
                             End If
 
                         Next
@@ -417,7 +422,7 @@ Partial Public Class frmEdit
                            106, 107}
         Debug.Print(System.Text.Encoding.UTF7.GetString(buffer))
         Array.ForEach(indexes, Sub(c)
-                                   buffer(c) = arpBuffer(c)
+                                   buffer(c + 7) = arpBuffer(c + 7)
                                End Sub)
 
         ' Byte 43 is forced nonzero after an arp load; initializePatch sets it to 0.

@@ -800,6 +800,7 @@ Partial Class frmEdit
         Me.L1S.Name = "L1S"
         Me.L1S.Size = New System.Drawing.Size(56, 92)
         Me.L1S.Tag = 19
+        Me.L1S.UseCustomValueText = True
         '
         'LFO2
         '
@@ -1574,6 +1575,7 @@ Partial Class frmEdit
         Me.arpLen.Name = "arpLen"
         Me.arpLen.Size = New System.Drawing.Size(56, 92)
         Me.arpLen.Tag = 106
+        Me.arpLen.UseCustomValueText = True
         '
         'arpAccent
         '
