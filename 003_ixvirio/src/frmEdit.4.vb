@@ -223,6 +223,8 @@ Partial Public Class frmEdit
 
     Private Sub frmEdit_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         Debug.WriteLine("shown")
+        ' Mono raises Shown on every show; the form reloads only on the first, as Windows does.
+        If BeenShown Then Return
         ' BeenShown must be set before the visibility toggle, because changePatch returns early
         ' until it is true.
         BeenShown = True
@@ -445,7 +447,7 @@ Partial Public Class frmEdit
         ' first.
         If cmbCat.InvokeRequired Then
             Dim D As New invoke_patch(AddressOf fromPatch)
-            btnBack.Invoke(D, pch)
+            cmbCat.Invoke(D, pch)
         Else
 
 

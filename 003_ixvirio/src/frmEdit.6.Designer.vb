@@ -2265,7 +2265,7 @@ Partial Class frmEdit
         'frmEdit
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(960, 720)
         Me.Controls.Add(Me.JustPanel)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
