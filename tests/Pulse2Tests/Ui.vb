@@ -15,7 +15,13 @@ Public Module Ui
     Private ReadOnly jobs As New BlockingCollection(Of Action)
     Private ReadOnly handled As New HashSet(Of Form)
     Private ReadOnly seen As New HashSet(Of Form)
-    Private watcher As System.Windows.Forms.Timer
+    Private ReadOnly answeredAt As New Dictionary(Of Form, Date)
+    ''' <summary>Dialogs that failed to take their answer; Run reports them.</summary>
+    Private ReadOnly failures As New List(Of String)
+    ''' <summary>A control of the UI thread that the answers are posted through, every 50 ms.</summary>
+    Private poster As Control
+    Private ticker As Threading.Timer
+    Private posted As Integer
     Private ReadOnly worker As Thread = StartWorker()
 
     Private Function StartWorker() As Thread
@@ -36,10 +42,14 @@ Public Module Ui
         Using done As New ManualResetEventSlim
             jobs.Add(Sub()
                          Try
-                             If watcher Is Nothing Then
-                                 watcher = New System.Windows.Forms.Timer With {.Interval = 50}
-                                 AddHandler watcher.Tick, AddressOf AnswerDialogs
-                                 watcher.Start()
+                             If poster Is Nothing Then
+                                 poster = New Control()
+                                 poster.CreateControl()
+                                 ' Posted messages reach the UI thread in nested modal loops too, even
+                                 ' while an earlier answer waits in one.
+                                 ticker = New Threading.Timer(Sub()
+                                                                  If Threading.Interlocked.Exchange(posted, 1) = 0 Then poster.BeginInvoke(New MethodInvoker(AddressOf AnswerDialogs))
+                                                              End Sub, Nothing, 50, 50)
                              End If
                              action()
                          Catch ex As Exception
@@ -51,6 +61,11 @@ Public Module Ui
             done.Wait()
         End Using
         If err IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(err).Throw()
+        If failures.Count > 0 Then
+            Dim text As String = String.Join(Environment.NewLine, failures)
+            failures.Clear()
+            Throw New Exception(text)
+        End If
     End Sub
 
     Public Sub Answer(ParamArray items As Object())
@@ -82,12 +97,23 @@ Public Module Ui
         Return m
     End Function
 
-    Private Sub AnswerDialogs(sender As Object, e As EventArgs)
+    Private Sub AnswerDialogs()
+        posted = 0
         Try
             AnswerOpenDialogs()
         Catch ex As Exception
-            Console.WriteLine("Answering a dialog failed: " & ex.ToString())
+            failures.Add("Answering a dialog failed: " & ex.ToString())
         End Try
+        ' A dialog still open 3 s after its answer is closed, so that a test fails instead of hanging.
+        For Each f In answeredAt.Keys.ToList()
+            If Not f.Visible Then
+                answeredAt.Remove(f)
+            ElseIf Date.Now - answeredAt(f) > TimeSpan.FromSeconds(3) Then
+                answeredAt.Remove(f)
+                failures.Add("The dialog " & f.Text & " did not close after its answer")
+                f.DialogResult = DialogResult.Cancel
+            End If
+        Next
     End Sub
 
     Private Sub AnswerOpenDialogs()
@@ -98,6 +124,7 @@ Public Module Ui
             ' A dialog is answered on the tick after it is first seen, once it takes input.
             If seen.Add(f) Then Continue For
             handled.Add(f)
+            answeredAt(f) = Date.Now
             Dim a As Object = If(answers.Count > 0, answers.Dequeue(), Nothing)
             Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             If text IsNot Nothing Then
