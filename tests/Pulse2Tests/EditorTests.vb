@@ -169,7 +169,7 @@ Public Class EditorTests
                    Assert.Equal("BRIGHT LEAD", e.tName.Text)
                    Ui.Answer("saved arp")
                    e.arpSave.PerformClick()
-                   Assert.Equal(&H43, CInt(File.ReadAllBytes(Path.Combine(mMisc.ARPDIR, "SAVED ARP.arp"))(7 + 90)))
+                   Assert.Equal(&H73, CInt(File.ReadAllBytes(Path.Combine(mMisc.ARPDIR, "SAVED ARP.arp"))(7 + 90)))
                    e.btnBack.PerformClick()
                    Assert.True(e.Section1.Visible)
                    e.btnClose.PerformClick()

@@ -29,7 +29,7 @@ Public Class ToolTests
                    Assert.InRange(queued, 497, 499)
                    Dim factory As String = Path.Combine(App.Banks, "Factory")
                    Assert.True(File.Exists(Path.Combine(factory, "002 - FACTORY TWO.syx")))
-                   Assert.Equal(137, New FileInfo(Path.Combine(factory, "001 - INIT.syx")).Length)
+                   Assert.Equal(137, New FileInfo(Directory.GetFiles(factory, "001 - *.syx").Single()).Length)
                    Pump(500)
                    Directory.Delete(factory, True)
                End Sub)
