@@ -24,6 +24,7 @@ Public Module App
             WriteBank("Alpha", "BRIGHT LEAD", "DEEP BASS", "SOFT PAD")
             WriteBank("Beta", "ZAP FX", "KEYS ONE")
             _main = Global.ixvirio.My.MyProject.Forms.frmMain
+            Messages.Clear()
             _main.Show()
             Pump(300)
             StartPads = Pads().Select(Function(x) Trim(x.Name) & "/" & x.getCategoryName).ToArray()
@@ -64,6 +65,12 @@ Public Module App
     Public Function Pads() As Patch()
         Return CType(Field("BNK"), Bank).Patches
     End Function
+
+    ''' <summary>Checks the connection to the synth again, as the MIDI setup does, and waits for it.</summary>
+    Public Sub Connect()
+        Main().checkConnected()
+        Assert.True(WaitFor(Function() mMain._connected))
+    End Sub
 
     ''' <summary>Selects a bank and loads it again from disk.</summary>
     Public Sub Fresh(bank As String)

@@ -17,16 +17,16 @@ Public Class MidiServicesTests
 
     <Fact>
     Public Sub OutputWritesShortMessagesAndSysexAsTheirBytes()
-        Dim start As Integer = PortBytes("out0").Length
+        Dim start As Integer = PortBytes("out1").Length
         Using dev As New MidiOutputDevice
-            dev.Open(0)
-            Assert.Equal("Stand-in MIDI Out 1", dev.Name)
+            dev.Open(1)
+            Assert.Equal("Stand-in MIDI Out 2", dev.Name)
             dev.SendShortMsg(&H90, &H3C, &H64)
             dev.SendLongMsg(New Byte() {&HF0, &H7E, 0, 6, 1, &HF7})
             dev.SendLongMsg("F0 7E 00 06 01 F7")
             dev.SendLongMsg("F0 7G")
         End Using
-        Assert.Equal(New Byte() {&H90, &H3C, &H64, &HF0, &H7E, 0, 6, 1, &HF7, &HF0, &H7E, 0, 6, 1, &HF7}, BytesSince("out0", start))
+        Assert.Equal(New Byte() {&H90, &H3C, &H64, &HF0, &H7E, 0, 6, 1, &HF7, &HF0, &H7E, 0, 6, 1, &HF7}, BytesSince("out1", start))
     End Sub
 
     <Fact>
@@ -47,11 +47,11 @@ Public Class MidiServicesTests
                                                  End SyncLock
                                              End Sub
             AddHandler dev.TimingClockReceived, Sub(s, e) Threading.Interlocked.Increment(clocks)
-            dev.Open(0)
+            dev.Open(1)
             Assert.True(dev.Connected)
-            AppendPort("in0", &H90, 1, 1)
+            AppendPort("in1", &H90, 1, 1)
             dev.Start()
-            AppendPort("in0", &H93, &H3C, &H64, &HF0, &H7E, 0, 6, 2, &HF7, &HF8, &HF0, 1, &HF7)
+            AppendPort("in1", &H93, &H3C, &H64, &HF0, &H7E, 0, 6, 2, &HF7, &HF8, &HF0, 1, &HF7)
             Assert.True(WaitFor(Function() longs.Count = 2 AndAlso clocks = 1 AndAlso shorts.Count = 1))
             dev.Stop()
         End Using

@@ -6,6 +6,7 @@ Public Class ToolTests
         Ui.Run(Sub()
                    Dim f = App.Main()
                    Synth.Store(1, App.Sound("FACTORY TWO", 4))
+                   If Directory.Exists(Path.Combine(App.Banks, "Factory")) Then Directory.Delete(Path.Combine(App.Banks, "Factory"), True)
                    Dim listed As String() = Nothing, queued As Integer = 0
                    Ui.Answer(New Action(Of Form)(Sub(d)
                                                      Dim tool = CType(d, frmSyxDump)
@@ -29,7 +30,7 @@ Public Class ToolTests
                    Assert.InRange(queued, 497, 499)
                    Dim factory As String = Path.Combine(App.Banks, "Factory")
                    Assert.True(File.Exists(Path.Combine(factory, "002 - FACTORY TWO.syx")))
-                   Assert.Equal(137, New FileInfo(Directory.GetFiles(factory, "001 - *.syx").Single()).Length)
+                   Assert.Equal(137, New FileInfo(Path.Combine(factory, "001 - FACTORY TWO.syx")).Length)
                    Pump(500)
                    Directory.Delete(factory, True)
                End Sub)
