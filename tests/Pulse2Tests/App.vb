@@ -66,6 +66,11 @@ Public Module App
         Return CType(Field("BNK"), Bank).Patches
     End Function
 
+    ''' <summary>The main window's activation, which a window manager gives and Xvfb has none of.</summary>
+    Public Sub Activate()
+        GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(_main, {EventArgs.Empty})
+    End Sub
+
     ''' <summary>Checks the connection to the synth again, as the MIDI setup does, and waits for it.</summary>
     Public Sub Connect()
         Main().checkConnected()

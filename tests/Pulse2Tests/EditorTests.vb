@@ -18,6 +18,14 @@ Public Class EditorTests
         Return Editor
     End Function
 
+    ''' <summary>Leaves the editor and returns to the main window, which unlocks its panels.</summary>
+    Private Shared Function Leave(e As frmEdit) As frmEdit
+        e.btnClose.PerformClick()
+        App.Activate()
+        Assert.True(App.Main().header.Enabled)
+        Return e
+    End Function
+
     Private Shared Function Buffer() As Byte()
         Return CType(GetType(frmEdit).GetField("buffer", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Editor), Byte())
     End Function
@@ -49,7 +57,7 @@ Public Class EditorTests
                    Assert.Equal("OFF", e.GlideMode.CustomValueText)
                    Assert.Equal("SINE", e.L1S.CustomValueText)
                    Assert.Equal(f.Left + f.Width \ 2, e.Left + e.Width \ 2, 1)
-                   e.btnClose.PerformClick()
+                   Leave(e)
                End Sub)
     End Sub
 
@@ -69,7 +77,7 @@ Public Class EditorTests
                                                                                                e.gVolume.Increment(1)
                                                                                            End Sub)))
                    Assert.Equal(126, Buffer()(42 + 7))
-                   e.btnClose.PerformClick()
+                   Leave(e)
                End Sub)
     End Sub
 
@@ -96,6 +104,7 @@ Public Class EditorTests
                    Assert.True(e.editDone)
                    Assert.Equal("SOFT PAD", App.DumpName(App.Dumps(sent).Last()))
                    Assert.Equal("SOFT PAD", Trim(App.Pads()(2).Name))
+                   App.Activate()
                End Sub)
     End Sub
 
@@ -119,9 +128,11 @@ Public Class EditorTests
                    Assert.Equal("DEEP BASS", App.DumpName(cancelled.Last()))
                    Assert.Equal(127, CInt(cancelled.Last()(42 + 7)))
                    Assert.True(e.editDone)
+                   App.Activate()
                    e = Open(2)
                    Dim escaped = App.Dumps(App.Sent(Sub() GetType(frmEdit).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(e, {New KeyEventArgs(Keys.Escape)})))
                    Assert.Equal("DEEP BASS", App.DumpName(escaped.Last()))
+                   App.Activate()
                End Sub)
     End Sub
 
@@ -136,7 +147,7 @@ Public Class EditorTests
                    Assert.Equal(3, e.vcfType.SelectedIndex)
                    Assert.Equal(90, e.gVolume.Value)
                    Assert.Equal(Param(42, 81), Ints(App.Sent(Sub() e.vcfCut.Increment(1))))
-                   e.btnClose.PerformClick()
+                   Leave(e)
                End Sub)
     End Sub
 
@@ -172,7 +183,7 @@ Public Class EditorTests
                    Assert.Equal(&H73, CInt(File.ReadAllBytes(Path.Combine(mMisc.ARPDIR, "SAVED ARP.arp"))(7 + 90)))
                    e.btnBack.PerformClick()
                    Assert.True(e.Section1.Visible)
-                   e.btnClose.PerformClick()
+                   Leave(e)
                End Sub)
     End Sub
 
@@ -189,7 +200,7 @@ Public Class EditorTests
                    Assert.Equal({8, 2, 1}, {e.arp_2.Value, e.arpd_2.Value, e.arpg_2.Value})
                    Assert.Equal(64, e.ValueCentered(0))
                    Assert.Equal(16, e.ValueCentered(-48))
-                   e.btnClose.PerformClick()
+                   Leave(e)
                End Sub)
     End Sub
 End Class

@@ -39,6 +39,7 @@ Public Module Ui
     ''' <summary>Runs an action on the UI thread and rethrows what it throws.</summary>
     Public Sub Run(action As Action)
         Dim err As Exception = Nothing
+        answers.Clear()
         Using done As New ManualResetEventSlim
             jobs.Add(Sub()
                          Try
