@@ -1371,9 +1371,9 @@ Public Class aKnob
             p.Y = FinishPoint.Y
             p.X = FinishPoint.X
 
-            ' This holds only the result of the latest move. MouseClick reads it to skip its click
-            ' step after a drag.
-            _dragged = IIf(_oldvalue <> _value, True, False)
+            ' Any move of the press that changed the value counts. MouseClick reads it to skip its
+            ' click step after a drag.
+            _dragged = _dragged Or _oldvalue <> _value
 
             reDraw()
 

@@ -367,7 +367,8 @@ Partial Public Class frmEdit
                             If foundCC Then Exit For
                             If cmb.Name.ToLower = mappedItem.Title.ToLower Then
                                 foundCC = True
-                                byPasstrigger = True
+                                ' Only a real change raises the event that consumes the flag.
+                                byPasstrigger = CType(cmb, ComboBox).SelectedIndex <> e.data2 And e.data2 < CType(cmb, ComboBox).Items.Count
                                 CType(cmb, ComboBox).SelectedIndex = e.data2
                             End If
 
@@ -376,7 +377,7 @@ Partial Public Class frmEdit
                             If foundCC Then Exit For
                             If k.Name.ToLower = mappedItem.Title.ToLower Then
                                 foundCC = True
-                                byPasstrigger = True
+                                byPasstrigger = CType(k, CheckBox).Checked <> (e.data2 = 1)
                                 ' Only the value 1 checks the box; any other value clears it.
                                 CType(k, CheckBox).Checked = e.data2 = 1
                             End If

@@ -146,6 +146,9 @@ Public Class EditorTests
                    Assert.Equal(80, e.vcfCut.Value)
                    Assert.Equal(3, e.vcfType.SelectedIndex)
                    Assert.Equal(90, e.gVolume.Value)
+                   e.o3Sync.Checked = True
+                   ' values the controls already hold, and an index the combo cannot take
+                   Assert.Empty(App.Sent(Sub() AppendPort("in0", &HB0, 41, 1, &HB0, 49, 3, &HB0, 49, 9), ms:=600))
                    Assert.Equal(Param(42, 81), Ints(App.Sent(Sub() e.vcfCut.Increment(1))))
                    Leave(e)
                End Sub)
