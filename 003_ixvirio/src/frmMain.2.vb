@@ -206,6 +206,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub browserpatchClick(ByVal sender As Object, ByVal e As MouseEventArgs)
+        _dragging = False
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Dim p As Patch = Browsings(sender.tag - 1)
             TriggerPatch(p, True)
@@ -226,7 +227,7 @@ Partial Public Class frmMain
 
     End Sub
     Public Sub buttonMouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
-        If _dragging Then
+        If _dragging And e.Button = MouseButtons.Left Then
             Dim mb As Button = sender
             _DragDroppatch = Browsings(mb.Tag - 1)
             ' DoDragDrop runs a modal loop and returns only after the drop, so ButtonDropped still
@@ -237,7 +238,7 @@ Partial Public Class frmMain
         End If
     End Sub
     Public Sub BankButtonMouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
-        If _dragging Then
+        If _dragging And e.Button = MouseButtons.Left Then
             Dim mb As Button = sender
             _DragDroppatch = BNK.Patches(mb.Tag - 1)
             Dim de As DragDropEffects = DragDropEffects.Copy
@@ -261,6 +262,7 @@ Partial Public Class frmMain
     End Sub
     Public Sub patchClick(ByVal sender As Object, ByVal e As MouseEventArgs)
         Dim b As Button = sender
+        _dragging = False
         setButtonId(b.Tag)
         ' Buffered mode or Shift wins first, then editor mode. A pending copy, move or swap is
         ' done only when neither applies.
@@ -551,6 +553,7 @@ Partial Public Class frmMain
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         computeDPI()
         Setup()
+        Randomize()
         setDemolabelsVersion()
         setProg(0)
         lblPatch.Text = ""

@@ -471,10 +471,10 @@ Partial Public Class frmMain
             ' as one long message.
             mMain.StopSyxRecording()
             mMain.StartSyxRecording(enumerations.LearningModes.SingleMessage)
-            mMain.SendMessage(_syxqueue(0))
             ' incoming removes this handler when it finishes, so it is added again for each
-            ' request.
+            ' request, before the request goes out, so that a quick reply finds it.
             AddHandler mMain.syxMessage, AddressOf incoming
+            mMain.SendMessage(_syxqueue(0))
 
             _syxqueue.RemoveAt(0)
 
@@ -924,14 +924,14 @@ Partial Public Class frmMain
         GenerateFileList()
 
         Dim query = From f As String In FileList
-                    Where True
+                    Where UCase(Pulse.getName(New MidiMsg().LongMessage("", My.Computer.FileSystem.ReadAllBytes(f)))).Contains(tstring)
 
         FLB.Controls.Clear()
         Browsings = New List(Of Patch)
         setCaption(query.Count & " Patches Found")
         Application.DoEvents()
         For Each b As String In query
-
+            If _stopPopulation Then Exit For
             Dim p = New Patch()
             p.setDimension(220, 42)
             p.PadBackColor = Color.SteelBlue

@@ -227,12 +227,12 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub tFind_TextChanged(sender As System.Object, e As System.EventArgs) Handles tFind.TextChanged
-        ' This loop ends only when _isPopulating is cleared by the populating code. DoEvents keeps
-        ' messages flowing so that code can see _stopPopulation and finish.
-        Do While _isPopulating
+        ' The populating loop runs beneath this handler (it raised it through DoEvents), so it can
+        ' only see _stopPopulation and finish once this handler has returned.
+        If _isPopulating Then
             _stopPopulation = True
             Application.DoEvents()
-        Loop
+        End If
 
     End Sub
 

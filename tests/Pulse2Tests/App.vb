@@ -9,6 +9,8 @@ Public Module App
     Private _main As frmMain
     ''' <summary>The pads' names and categories, and the messages shown, as the program started.</summary>
     Public StartPads, StartMessages, StartBanks As String()
+    ''' <summary>The first random number the UI thread draws after the start.</summary>
+    Public StartRandom As Single
 
     Public ReadOnly Property Banks As String
         Get
@@ -26,6 +28,7 @@ Public Module App
             _main = Global.ixvirio.My.MyProject.Forms.frmMain
             Messages.Clear()
             _main.Show()
+            StartRandom = Rnd()
             Pump(300)
             StartPads = Pads().Select(Function(x) Trim(x.Name) & "/" & x.getCategoryName).ToArray()
             StartMessages = Messages.ToArray()
@@ -89,6 +92,17 @@ Public Module App
 
     Public Sub ClickPad(n As Integer)
         Mouse(Pads()(n - 1))
+    End Sub
+
+    ''' <summary>
+    ''' A user's click on a pad: the press, the click, then the pointer moving on with no button
+    ''' down. A drag still armed then would start with no button down and, under Mono, never end.
+    ''' </summary>
+    Public Sub UserClick(n As Integer)
+        Mouse(Pads()(n - 1), MouseButtons.Left, True)
+        ClickPad(n)
+        Assert.False(CBool(Field("_dragging")), "The click left a drag armed")
+        GetType(Control).GetMethod("OnMouseMove", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Pads()(n - 1).getButton, {New MouseEventArgs(MouseButtons.None, 0, 1, 1, 0)})
     End Sub
 
     ''' <summary>Opens a pad's menu, as a right press does; the menu is closed again.</summary>

@@ -25,6 +25,11 @@ Public Class MenuTests
                    App.Drop(found(0), 4)
                    Assert.Equal({"BRIGHT LEAD", "DEEP BASS", "SOFT PAD", "ZAP FX"}, App.Names(4))
                    Assert.Equal("ZAP FX", Trim(found(0).Name))
+                   f.cmbBrowser.SelectedItem = "ALL"
+                   f.tFind.Text = "one"
+                   f.btnBrowse.PerformClick()
+                   Assert.Equal({"KEYS ONE"}, CType(App.Field("Browsings"), List(Of Patch)).Select(Function(p) Trim(p.Name)).ToArray())
+                   f.tFind.Text = ""
                End Sub)
     End Sub
 

@@ -32,7 +32,7 @@ Public Class MidiJobTests
                    Dim f = App.Main()
                    App.Connect()
                    App.Fresh("Alpha")
-                   Dim sent = App.Sent(Sub() App.ClickPad(2))
+                   Dim sent = App.Sent(Sub() App.UserClick(2))
                    Dim dump = App.Dumps(sent).Single()
                    Assert.Equal({&HB0, &H78, &H7F}, sent.Take(3).Select(Function(b) CInt(b)))
                    Assert.Equal("DEEP BASS", App.DumpName(dump))

@@ -68,7 +68,7 @@ Public Class SiteTests
                    Assert.Equal({"Invalid Patch", "Invalid Patch", "Downloading Not Available in Demo Version"}, Ui.Messages)
                    Assert.True(browser.isBrowser())
                    browser.Close()
-                   App.SetField("_dragging", False)
+                   App.UserClick(1)
                    App.Drop(Nothing, 3, helpers.HOMEROOT & "#SYXTOKEN" & Convert.ToBase64String(posted))
                    Assert.Equal({"BRIGHT LEAD", "DEEP BASS", "POSTED ONE"}, App.Names(3))
                    Assert.Equal(3, App.Pads()(2).index)

@@ -14,6 +14,12 @@ Public Class StartTests
                    Assert.True(mMain.mIN.Connected)
                    Assert.True(mMain.mOUT1.Connected)
                    Assert.Empty(App.StartMessages)
+                   ' Randomize at the start: the first random number is not one an unseeded thread draws.
+                   Dim unseeded As New List(Of Single)
+                   Dim t As New Threading.Thread(Sub() unseeded.AddRange(Enumerable.Range(0, 1000).Select(Function(i) Rnd())))
+                   t.Start()
+                   t.Join()
+                   Assert.DoesNotContain(App.StartRandom, unseeded)
                End Sub)
     End Sub
 End Class
