@@ -923,8 +923,8 @@ Partial Public Class frmMain
 
         GenerateFileList()
 
-        Dim query = From f As String In FileList
-                    Where UCase(Pulse.getName(New MidiMsg().LongMessage("", My.Computer.FileSystem.ReadAllBytes(f)))).Contains(tstring)
+        Dim query = (From f As String In FileList
+                     Where UCase(Pulse.getName(New MidiMsg().LongMessage("", My.Computer.FileSystem.ReadAllBytes(f)))).Contains(tstring)).ToList()
 
         FLB.Controls.Clear()
         Browsings = New List(Of Patch)
