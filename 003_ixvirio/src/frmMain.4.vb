@@ -229,10 +229,7 @@ Partial Public Class frmMain
     Private Sub tFind_TextChanged(sender As System.Object, e As System.EventArgs) Handles tFind.TextChanged
         ' The populating loop runs beneath this handler (it raised it through DoEvents), so it can
         ' only see _stopPopulation and finish once this handler has returned.
-        If _isPopulating Then
-            _stopPopulation = True
-            Application.DoEvents()
-        End If
+        If _isPopulating Then _stopPopulation = True
 
     End Sub
 
