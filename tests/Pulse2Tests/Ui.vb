@@ -125,7 +125,6 @@ Public Module Ui
             ' A dialog is answered on the tick after it is first seen, once it takes input.
             If seen.Add(f) Then Continue For
             handled.Add(f)
-            answeredAt(f) = Date.Now
             Dim a As Object = If(answers.Count > 0, answers.Dequeue(), Nothing)
             Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             If text IsNot Nothing Then
@@ -146,6 +145,8 @@ Public Module Ui
                     f.DialogResult = DialogResult.Cancel
                 End If
             End If
+            ' The 3 s count from the end of the answer: a form's answer may pump for longer.
+            answeredAt(f) = Date.Now
         Next
     End Sub
 
