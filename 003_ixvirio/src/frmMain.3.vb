@@ -923,8 +923,11 @@ Partial Public Class frmMain
 
         GenerateFileList()
 
+        ' Kind item k is category k - 1; "All" (item 0) lists every category.
+        Dim kind As Integer = cmbKind.SelectedIndex - 1
         Dim query = (From f As String In FileList
-                     Where UCase(Pulse.getName(New MidiMsg().LongMessage("", My.Computer.FileSystem.ReadAllBytes(f)))).Contains(tstring)).ToList()
+                     Let m = New MidiMsg().LongMessage("", My.Computer.FileSystem.ReadAllBytes(f))
+                     Where UCase(Pulse.getName(m)).Contains(tstring) AndAlso (kind < 0 OrElse m.getLongMessageData(134) = kind) Select f).ToList()
 
         FLB.Controls.Clear()
         Browsings = New List(Of Patch)

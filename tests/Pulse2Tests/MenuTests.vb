@@ -30,6 +30,11 @@ Public Class MenuTests
                    f.btnBrowse.PerformClick()
                    Assert.Equal({"KEYS ONE"}, CType(App.Field("Browsings"), List(Of Patch)).Select(Function(p) Trim(p.Name)).ToArray())
                    f.tFind.Text = ""
+                   f.cmbBrowser.SelectedItem = "Beta"
+                   f.cmbKind.SelectedIndex = 2
+                   f.btnBrowse.PerformClick()
+                   Assert.Equal({"ZAP FX"}, CType(App.Field("Browsings"), List(Of Patch)).Select(Function(p) Trim(p.Name)).ToArray())
+                   f.cmbKind.SelectedIndex = 0
                End Sub)
     End Sub
 
