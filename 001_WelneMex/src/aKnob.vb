@@ -569,7 +569,7 @@ Public Class aKnob
             Case Is = TickStyle.Red
                 s = "k2t"
             Case Is = TickStyle.MiniBlackDot
-                s = "mini_dot_red"
+                s = "mini_dot_black"
             Case Is = TickStyle.MiniBlueDot
                 s = "mini_dot_blue"
             Case Is = TickStyle.MiniRedDot
@@ -668,6 +668,7 @@ Public Class aKnob
             ' Ignored unless below _max. The reset value is raised to the minimum either way.
             If value < _max Then
                 _min = value
+                If _value < _min Then _value = _min
             End If
             _resetValue = IIf(_resetValue > _min, _resetValue, _min)
             setLayout()
@@ -682,6 +683,7 @@ Public Class aKnob
             ' Ignored unless above _min; the layout is redone only when accepted.
             If value > _min Then
                 _max = value
+                If _value > _max Then _value = _max
                 setLayout()
             End If
         End Set
@@ -921,8 +923,10 @@ Public Class aKnob
     End Function
 
     Private Sub UserControl1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        ' Timer handlers are attached once, when the control loads.
+        ' Timer handlers are attached once, when the control loads. The label timer raises its
+        ' handler on the control's thread.
         AddHandler _dTimer.Elapsed, AddressOf resetLabel
+        _dTimer.SynchronizingObject = Me
         AddHandler _clickTimer.Elapsed, AddressOf _timerclick
 
         ' Any size change repaints the whole control.
@@ -1075,10 +1079,12 @@ Public Class aKnob
             Dim rect As New Rectangle(0, 0, Me.Width, Me.Height)
             Dim i = screen.Clone
             g.Dispose()
+            screen.Dispose()
             screen = New Bitmap(Me.Width, Me.Height)
 
             g = Graphics.FromImage(screen)
             g.DrawImage(i, rect, 0, 0, Me.Width, Me.Height, GraphicsUnit.Pixel, attributes)
+            i.Dispose()
 
         End If
         g.Dispose()
@@ -1333,12 +1339,14 @@ Public Class aKnob
             Dim FinishPoint As New Point(Control.MousePosition.X, Control.MousePosition.Y)
 
             Dim y As Integer = FinishPoint.Y - p.Y
+            Dim fromY As Integer = p.Y, toY As Integer = FinishPoint.Y
             ' When the horizontal move is larger, X replaces Y for this step, so sideways drags
             ' also turn the knob. A rightward move then counts like a downward one and decrements.
+            ' The stored press point keeps its own Y for the next move.
             If Math.Abs(y) < Math.Abs(FinishPoint.X - p.X) Then
-                FinishPoint.Y = FinishPoint.X
-                p.Y = p.X
-                y = FinishPoint.Y - p.Y
+                toY = FinishPoint.X
+                fromY = p.X
+                y = toY - fromY
             End If
             Dim r As Integer = _max - _min
             Dim _angle As Integer
@@ -1362,7 +1370,7 @@ Public Class aKnob
             Dim _oldvalue As Integer = _value
 
 
-            If FinishPoint.Y < p.Y Then
+            If toY < fromY Then
                 Increment(y, RaiseValueChangedEvent:=False)
             Else
                 Decrement(y, RaiseValueChangedEvent:=False)
@@ -1464,7 +1472,9 @@ Public Class aKnob
 
 
         ' The whole control is composed off-screen on each paint and drawn in one call.
-        pe.Graphics.DrawImage(OverlayImgs(bgimage, fgimage, New Point(0, 0)), New Point(0, 0))
+        Using screen As Bitmap = OverlayImgs(bgimage, fgimage, New Point(0, 0))
+            pe.Graphics.DrawImage(screen, New Point(0, 0))
+        End Using
     End Sub
 
     Private Sub aKnob_FontChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FontChanged

@@ -97,7 +97,7 @@ Public Module SystemInfo
 
         Return -1
     End Function
-    Public Function GetSystemOutputDeviceId(ByVal midiOutDev As MidiInputDevice) As Integer
+    Public Function GetSystemOutputDeviceId(ByVal midiOutDev As MidiOutputDevice) As Integer
         Dim devId As UInteger
         If midiOutDev Is Nothing OrElse True <> midiOutDev.Connected Then Return -1
 

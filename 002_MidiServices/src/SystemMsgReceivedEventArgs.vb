@@ -5,8 +5,8 @@ Public NotInheritable Class SystemMsgReceivedEventArgs
     Dim _Msg As Integer
 
     ''' <summary>
-    ''' value1 is the whole packed value, so Msg casts it including any data bytes. For example,
-    ''' &amp;HF8 maps to SystemStatus &amp;HF8.
+    ''' value1 is the whole packed value, and Msg reads its low byte, the status. For example,
+    ''' &amp;H05F3 (song select 5) maps to SystemStatus &amp;HF3.
     ''' </summary>
     Sub New(value1 As Integer, value2 As Integer)
         _Msg = value1
@@ -21,7 +21,7 @@ Public NotInheritable Class SystemMsgReceivedEventArgs
 
     Public ReadOnly Property Msg As SystemStatus Implements ISystemMsg.Msg
         Get
-            Return CType(_Msg, SystemStatus)
+            Return CType(_Msg And &HFF, SystemStatus)
         End Get
     End Property
 End Class

@@ -162,14 +162,16 @@ Public Class MidiMsg
                 End Try
                 Return Me
             Case "longmessage"
+                _type = MidiMsg.messagetype.longmessage
                 _longMessage = r(1)
-                ReDim _longMessageBuffer(r.Length - 1)
-                For k As Integer = 1 To r.Length - 1
-                    _longMessageBuffer(k - 1) = CByte(CSng((r(k))))
+                ReDim _longMessageBuffer(r.Length - 3)
+                For k As Integer = 2 To r.Length - 1
+                    _longMessageBuffer(k - 2) = CByte(CSng((r(k))))
                 Next
 
                 Return Me
             Case "systemmessage"
+                _type = MidiMsg.messagetype.systemmessage
                 _sysmessage = CType(CInt(r(1)), messagetype)
                 Return Me
             Case Else

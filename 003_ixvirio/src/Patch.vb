@@ -96,28 +96,35 @@ Imports System.Windows.Forms
         Dim sfMid As New StringFormat
         sfMid.Alignment = StringAlignment.Near
 
+        Dim backBrush As New SolidBrush(PadBackColor), foreBrush As New SolidBrush(PadForeColor)
         'background
-        p.Graphics.FillRectangle(New SolidBrush(PadBackColor), bgRect)
+        p.Graphics.FillRectangle(backBrush, bgRect)
         'text
-        p.Graphics.DrawString(_name, mainFont2, New SolidBrush(PadForeColor), textRect, sfMid)
+        p.Graphics.DrawString(_name, mainFont2, foreBrush, textRect, sfMid)
         Dim catForeColor As Color
         'paint(foreback) category
         catForeColor = PadForeColor
         p.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
-        p.Graphics.DrawString(getCategoryName, smallFont, New SolidBrush(catForeColor), catRect, sfBottom)
-        p.Graphics.DrawString(TextExtra, smallFont, New SolidBrush(catForeColor), extraRect, sfBottom)
+        p.Graphics.DrawString(getCategoryName, smallFont, foreBrush, catRect, sfBottom)
+        p.Graphics.DrawString(TextExtra, smallFont, foreBrush, extraRect, sfBottom)
         'bg of icon
-        p.Graphics.FillRectangle(New SolidBrush(Color.SteelBlue), iconRect)
+        p.Graphics.FillRectangle(Brushes.SteelBlue, iconRect)
 
         'border
         If _selected Then
-            p.Graphics.DrawRectangle(New Pen(Color.White, fpen), fgRect)
+            Using borderPen As New Pen(Color.White, fpen)
+                p.Graphics.DrawRectangle(borderPen, fgRect)
+            End Using
         End If
 
         ' The number is zero-padded to three digits, so 7 is drawn as "007".
-        p.Graphics.DrawString(Format(index, "000"), b.Font, New SolidBrush(Color.White), iconTextRect)
+        p.Graphics.DrawString(Format(index, "000"), b.Font, Brushes.White, iconTextRect)
 
-        p.Dispose()
+        smallFont.Dispose()
+        miniFont.Dispose()
+        mainFont2.Dispose()
+        backBrush.Dispose()
+        foreBrush.Dispose()
     End Sub
 
     Public Function getCategoryName() As String
@@ -230,7 +237,7 @@ Imports System.Windows.Forms
         Dim newname As String = Trim(s)
         ' Patch names are stored as exactly 14 characters: longer input is cut to 14, and shorter
         ' input is padded with spaces. For example, "Bass" becomes "Bass" plus 10 spaces.
-        If newname.Length > 14 Then newname = newname.Substring(0, 14)
+        If newname.Length > 14 Then newname = Trim(newname.Substring(0, 14))
         Dim l = newname.Length
         Dim padding As String = StrDup(14 - l, " ")
         newname = Trim(newname) & padding
@@ -293,6 +300,8 @@ Imports System.Windows.Forms
 
         Dim tmr As New Timers.Timer
         AddHandler tmr.Elapsed, AddressOf resetbutton
+        ' Each tick runs on the button's thread, where its colours may be changed.
+        tmr.SynchronizingObject = _button
         tmr.Interval = 100
         With CType(_button, Button)
             .BackColor = Color.White
@@ -315,6 +324,7 @@ Imports System.Windows.Forms
         ' stops once the count reaches 1.
         If Not _blinkcount > 1 Then
             tmr.Stop()
+            tmr.Dispose()
         Else
             If _blinkcount Mod 2 = 0 Then
                 With CType(_button, Button)

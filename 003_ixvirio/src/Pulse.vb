@@ -147,7 +147,7 @@ Module Pulse
         If s.Length < 1 Then Return False
         If s.Length > 14 Then Return False
         For i = 0 To s.Length - 1
-            If Asc(s.Chars(i)) < 32 Or Asc(s.Chars(i)) > 127 Then Return False
+            If Asc(s.Chars(i)) < 32 Or Asc(s.Chars(i)) > 126 Then Return False
         Next
         Return True
 
@@ -173,9 +173,9 @@ Module Pulse
         End Try
         Dim patchPath As String = f & "\" & bankName & "\" & filename
 
-        If autorename And bankName = "Snapshots" And File.Exists(patchPath) Then
+        While autorename And bankName = "Snapshots" And File.Exists(patchPath)
             patchPath = Replace(patchPath, ".syx", "_.syx")
-        End If
+        End While
         writePatch(p, patchPath)
     End Sub
     Public Function SaveArp(ByVal pc As Patch) As Boolean
@@ -238,7 +238,9 @@ Module Pulse
                 "Press Cancel to Abort", vbYesNoCancel, "Patch Downloader")
 
             If result = vbCancel Then Return
-            If result = vbNo Then patchPath = Replace(patchPath, ".syx", "_.syx")
+            While result = vbNo And File.Exists(patchPath)
+                patchPath = Replace(patchPath, ".syx", "_.syx")
+            End While
         End If
         writePatch(p, patchPath)
         MsgBox("Patch Downlaoded to: " & My.Resources.DOWNLOADBANK & "/" & Path.GetFileName(patchPath))
@@ -248,7 +250,7 @@ Module Pulse
         Dim t As New MidiMsg
         t.LongMessage("sysex", p.getLongMessageData.Clone)
         t = ClearPostion(t)
-        Using binwrtr As New BinaryWriter(File.OpenWrite(FilePath))
+        Using binwrtr As New BinaryWriter(File.Create(FilePath))
             binwrtr.Write(t.getLongMessageData)
         End Using
     End Sub

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Runtime.Serialization
 Imports System.Runtime.Serialization.Formatters.Binary
 
 <Serializable()>
@@ -99,17 +100,29 @@ Public Class TriggerMap
         _currentPath = Path.GetDirectoryName(f)
         _fileName = Path.GetFileName(f)
         Dim byteArray() As Byte = My.Computer.FileSystem.ReadAllBytes(f)
-        Dim deserializer As New BinaryFormatter
+        Dim deserializer As New BinaryFormatter With {.Binder = New TriggerBinder}
         _triggers = deserializer.Deserialize(New MemoryStream(byteArray))
     End Sub
 
     Public Sub SaveToFile(ByVal f As String)
         _currentPath = Path.GetDirectoryName(f)
         _fileName = Path.GetFileName(f)
-        Using binwrtr As New BinaryWriter(File.OpenWrite(f))
+        Using binwrtr As New BinaryWriter(File.Create(f))
             binwrtr.Write(serialize(_triggers))
         End Using
     End Sub
+    ''' <summary>
+    ''' A map file holds only the trigger messages, so any other type in it is refused.
+    ''' </summary>
+    Private Class TriggerBinder
+        Inherits SerializationBinder
+        Public Overrides Function BindToType(assemblyName As String, typeName As String) As Type
+            For Each t As Type In {GetType(MidiMsg()), GetType(MidiMsg), GetType(MidiMsg.messagetype)}
+                If t.FullName = typeName Then Return t
+            Next
+            Throw New SerializationException("Not a trigger map type: " & typeName)
+        End Function
+    End Class
     Private Function serialize(ByVal map() As MidiMsg) As Byte()
 
         Using objMemoryStream As New MemoryStream()

@@ -48,7 +48,14 @@ Public Class FlickerButton
         FlatStyle = Windows.Forms.FlatStyle.Flat
         BackColor = Color.Gray
         _timer.Interval = _statetimeout
+        ' The border changes on each tick, so the ticks are raised on the button's thread.
+        _timer.SynchronizingObject = Me
         _timer.Start()
+    End Sub
+
+    Protected Overrides Sub Dispose(disposing As Boolean)
+        If disposing Then _timer.Dispose()
+        MyBase.Dispose(disposing)
     End Sub
 
     Public Overrides Property BackColor() As Color

@@ -102,8 +102,8 @@ Partial Public Class frmEdit
     Private Sub kArp_valueChanged(Sender As Object, v As Integer) Handles kArp.valueChanged, AKnob1.valueChanged
         Dim keyArg() As String = {"OFF", "ON", "HOLD"}
         ' Only values 0 to 2 have labels; a larger value throws.
-        kArp.CustomValueText = keyArg(v)
-        kArp.Refresh()
+        CType(Sender, aKnob).CustomValueText = keyArg(v)
+        CType(Sender, aKnob).Refresh()
 
     End Sub
 
@@ -674,8 +674,9 @@ Partial Public Class frmEdit
     Sub drawBorder(sender As Object, e As PaintEventArgs) Handles JustPanel.Paint
         Dim Width As Integer = 12
         Dim rectToDraw As New Rectangle(0, 0, JustPanel.ClientSize.Width, JustPanel.ClientSize.Height)
-        e.Graphics.DrawRectangle(New Pen(Color.Crimson, Width), rectToDraw)
-        e.Graphics.Dispose()
+        Using borderPen As New Pen(Color.Crimson, Width)
+            e.Graphics.DrawRectangle(borderPen, rectToDraw)
+        End Using
     End Sub
 
     Private Sub rMenu_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles rMenu.Opening

@@ -302,6 +302,7 @@ Partial Public Class frmMain
 
             Next
         Next
+        RemoveHandler _tmr.Elapsed, AddressOf processQueue
         AddHandler _tmr.Elapsed, AddressOf processQueue
         _tmr.Enabled = True
         _tmr.Start()

@@ -625,6 +625,7 @@ Partial Public Class frmMain
                 patchNavigate(-1, IIf(My.Computer.Keyboard.ShiftKeyDown, False, True))
 
             Case Keys.F8
+                If buttonId = -1 Then Exit Sub
                 Dim p As Patch = BNK.Patches(buttonId - 1)
                 TriggerPatch(p, False)
                 p.blink(10)

@@ -71,6 +71,7 @@ Public Class frmSyx
     ''' must still be in that folder. lCurrent changes only on Refresh or load.
     ''' </summary>
     Private Sub syxlist_DoubleClick(sender As System.Object, e As System.EventArgs) Handles syxlist.DoubleClick
+        If syxlist.SelectedItem Is Nothing Then Exit Sub
         _currentFile = CStr(syxlist.SelectedItem)
         frmMain.sendSyxFile(My.Settings.SYXPATH & "\" & _currentFile & ".syx")
     End Sub

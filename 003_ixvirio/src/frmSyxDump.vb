@@ -7,8 +7,7 @@ Public Class frmSyxDump
 
 
     ''' <summary>
-    ''' Load sets the interval to 300 ms. Elapsed is raised on a thread-pool thread, not the UI
-    ''' thread.
+    ''' Load sets the interval to 300 ms, and Elapsed is raised on the form's thread.
     ''' </summary>
     Dim _tmr As New System.Timers.Timer(500)
 
@@ -19,6 +18,7 @@ Public Class frmSyxDump
     Private Sub frmSyxDump_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         loadAlphas()
         _tmr.Interval = 300
+        _tmr.SynchronizingObject = Me
         _tmr.Stop()
 
     End Sub
@@ -78,12 +78,12 @@ Public Class frmSyxDump
 
         Dim longMsg As Byte() = e.GetBytes()
         msg.LongMessage(e.Message, longMsg)
-        _syxqueue.Add(msg)
 
         If _syxlist.InvokeRequired Then
             Dim d As New SetLearnedCallback(AddressOf incoming)
             Me.Invoke(d, New Object() {e})
         Else
+            _syxqueue.Add(msg)
 
             Dim c As Integer = longMsg.Count()
             ' Only a message ending in 247 is handled, and only a 137-byte one counts as a program
@@ -136,6 +136,7 @@ Public Class frmSyxDump
         Dim b As Byte() = getSyxfromString("F0 3E 16 00 00 " & Hex(bnk.Value - 1) & " " & Hex(program.Value - 1) & " F7")
 
         Dim msg As New MidiMsg
+        RemoveHandler syxMessage, AddressOf incoming
         AddHandler syxMessage, AddressOf incoming 'replaced by older code.
         StopSyxRecording() 'just in case.
         StartSyxRecording(enumerations.LearningModes.MultipleMessage)
@@ -177,6 +178,7 @@ Public Class frmSyxDump
 
         Next
 
+        RemoveHandler _tmr.Elapsed, AddressOf processQueue
         AddHandler _tmr.Elapsed, AddressOf processQueue
 
         _tmr.Start()

@@ -48,7 +48,7 @@ Partial Module mMain
         ' and being replaced.
         On Error Resume Next
         MidiServices.SystemInfo.DisconnectDevice(mIN, mOUT1)
-        MidiServices.SystemInfo.DisconnectDevice(mIN2, mOUT2)
+        MidiServices.SystemInfo.DisconnectDevice(mIN, mOUT2)
 
         mIN.Dispose()
         mIN2.Dispose()

@@ -40,6 +40,18 @@ Public Class KnobTests
                        Raise(k, "OnMouseDown", MouseButtons.Right)
                        Raise(k, "OnMouseClick", MouseButtons.Right)
                        Assert.Equal(-64, k.Value)
+                       ' A sideways drag, then a downward one measured from the press height.
+                       k.Value = 0
+                       Cursor.Position = New Point(100, 100)
+                       Raise(k, "OnMouseDown")
+                       For Each pt In {New Point(130, 100), New Point(130, 110)}
+                           Cursor.Position = pt
+                           Raise(k, "OnMouseMove")
+                       Next
+                       Raise(k, "OnMouseUp")
+                       Assert.Equal(-20, k.Value)
+                       k.MaximumValue = -30
+                       Assert.Equal(-30, k.Value)
                    End Using
                End Sub)
     End Sub

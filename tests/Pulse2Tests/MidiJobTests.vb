@@ -32,6 +32,7 @@ Public Class MidiJobTests
                    Dim f = App.Main()
                    App.Connect()
                    App.Fresh("Alpha")
+                   Assert.Empty(App.Sent(Sub() App.Key(Keys.F8)))
                    Dim sent = App.Sent(Sub() App.UserClick(2))
                    Dim dump = App.Dumps(sent).Single()
                    Assert.Equal({&HB0, &H78, &H7F}, sent.Take(3).Select(Function(b) CInt(b)))

@@ -21,6 +21,7 @@ Public Class MidiServicesTests
         Using dev As New MidiOutputDevice
             dev.Open(1)
             Assert.Equal("Stand-in MIDI Out 2", dev.Name)
+            Assert.Equal(1, SystemInfo.GetSystemOutputDeviceId(dev))
             dev.SendShortMsg(&H90, &H3C, &H64)
             dev.SendLongMsg(New Byte() {&HF0, &H7E, 0, 6, 1, &HF7})
             dev.SendLongMsg("F0 7E 00 06 01 F7")
@@ -34,6 +35,7 @@ Public Class MidiServicesTests
         Dim shorts As New List(Of ShortMsgReceivedEventArgs)
         Dim longs As New List(Of Byte())
         Dim clocks As Integer = 0
+        Dim system As SystemStatus
         Using dev As New MidiInputDevice
             dev.MidiClockEnabled = True
             AddHandler dev.ShortMsgReceived, Sub(s, e)
@@ -47,12 +49,13 @@ Public Class MidiServicesTests
                                                  End SyncLock
                                              End Sub
             AddHandler dev.TimingClockReceived, Sub(s, e) Threading.Interlocked.Increment(clocks)
+            AddHandler dev.SystemMsgReceived, Sub(s, e) system = e.Msg
             dev.Open(1)
             Assert.True(dev.Connected)
             AppendPort("in1", &H90, 1, 1)
             dev.Start()
-            AppendPort("in1", &H93, &H3C, &H64, &HF0, &H7E, 0, 6, 2, &HF7, &HF8, &HF0, 1, &HF7)
-            Assert.True(WaitFor(Function() longs.Count = 2 AndAlso clocks = 1 AndAlso shorts.Count = 1))
+            AppendPort("in1", &H93, &H3C, &H64, &HF0, &H7E, 0, 6, 2, &HF7, &HF8, &HF0, 1, &HF7, &HF3, 5)
+            Assert.True(WaitFor(Function() longs.Count = 2 AndAlso clocks = 1 AndAlso shorts.Count = 1 AndAlso system <> 0))
             dev.Stop()
         End Using
         Dim m = shorts(0)
@@ -63,6 +66,7 @@ Public Class MidiServicesTests
         Assert.Equal(&H64, CInt(m.Data2))
         Assert.Equal(New Byte() {&HF0, &H7E, 0, 6, 2, &HF7}, longs(0))
         Assert.Equal(New Byte() {&HF0, 1, &HF7}, longs(1))
+        Assert.Equal(SystemStatus.SongSelect, system)
     End Sub
 
     <Fact>
