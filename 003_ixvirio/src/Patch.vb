@@ -104,9 +104,10 @@ Imports System.Windows.Forms
         Dim catForeColor As Color
         'paint(foreback) category
         catForeColor = PadForeColor
+        Dim catBrush As New SolidBrush(catForeColor)
         p.Graphics.TextRenderingHint = Drawing.Text.TextRenderingHint.ClearTypeGridFit
-        p.Graphics.DrawString(getCategoryName, smallFont, foreBrush, catRect, sfBottom)
-        p.Graphics.DrawString(TextExtra, smallFont, foreBrush, extraRect, sfBottom)
+        p.Graphics.DrawString(getCategoryName, smallFont, catBrush, catRect, sfBottom)
+        p.Graphics.DrawString(TextExtra, smallFont, catBrush, extraRect, sfBottom)
         'bg of icon
         p.Graphics.FillRectangle(Brushes.SteelBlue, iconRect)
 
@@ -125,6 +126,7 @@ Imports System.Windows.Forms
         mainFont2.Dispose()
         backBrush.Dispose()
         foreBrush.Dispose()
+        catBrush.Dispose()
     End Sub
 
     Public Function getCategoryName() As String
