@@ -35,13 +35,13 @@ Public NotInheritable Class ErrorMsgReceivedEventArgs
     End Property
 
     Private Shared Function GetErrDescription(code As Integer, devType As MidiDeviceType) As String
-        Dim class_strReturnVal As String
+        Dim description As String
         ' Any device type other than Output uses the input error text.
         If devType = MidiDeviceType.Output Then
-            class_strReturnVal = SystemInfo.GetOutputErrorString(code)
+            description = SystemInfo.GetOutputErrorString(code)
         Else
-            class_strReturnVal = SystemInfo.GetInputErrorString(code)
+            description = SystemInfo.GetInputErrorString(code)
         End If
-        Return class_strReturnVal
+        Return description
     End Function
 End Class

@@ -32,10 +32,10 @@ Friend NotInheritable Class HMIDIIN
     Friend Function InputOpen(devId As Integer, inProc As DeviceCallbackProc) As MMRESULT
         ' The pointer returned here does not keep the delegate alive. The caller must hold a
         ' reference to inProc for as long as the device stays open.
-        Dim tmp As IntPtr = Marshal.GetFunctionPointerForDelegate(inProc)
+        Dim procPtr As IntPtr = Marshal.GetFunctionPointerForDelegate(inProc)
         ' handle is filled in through the ByRef parameter. The device id is also passed back as
         ' callback instance data, and CallbackOptions.Function makes winmm call the pointer.
-        Dim res As MMRESULT = NativeMethods.midiInOpen(handle, devId, tmp, New IntPtr(devId), CallbackOptions.Function)
+        Dim res As MMRESULT = NativeMethods.midiInOpen(handle, devId, procPtr, New IntPtr(devId), CallbackOptions.Function)
         If res <> MMRESULT.MMSYSERR_NOERROR Then
             ' Zeroing the handle on failure keeps IsInvalid true, so ReleaseHandle never closes a
             ' device that never opened.

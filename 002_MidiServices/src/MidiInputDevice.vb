@@ -85,8 +85,7 @@ Public Class MidiInputDevice
         If DeviceHandle.IsInvalid Then
             Caps = New MIDIINCAPS
             Dim res As MMRESULT = DeviceHandle.InputOpen(devId, MidiInProc)
-            ' Zero is MMSYSERR_NOERROR.
-            If CLng(res) = 0 Then
+            If res = MMRESULT.MMSYSERR_NOERROR Then
                 Caps = SystemInfo.GetInDevCaps(Handle)
                 InitializeBuffer()
             Else

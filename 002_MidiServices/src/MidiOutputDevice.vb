@@ -79,7 +79,7 @@ Public Class MidiOutputDevice
         If data Is Nothing Then Exit Sub
         If Connected = False Then Exit Sub
         ' The bytes are copied, so the header gets its own array.
-        Dim cp = data.ToArray.Clone
+        Dim cp = data.ToArray
         Using hdr As New midihdr_Out(cp, unprepareProc)
             ' If preparing fails, nothing is sent and no error event is raised.
             If DeviceHandle.PrepareHeader(hdr.HeaderPointer) <> MMRESULT.NOERROR Then

@@ -88,24 +88,24 @@ Public Module SystemInfo
 
     Public Function GetSystemInputDeviceId(ByVal midiInDev As MidiInputDevice) As Integer
         Dim devId As UInteger
-        ' Returns -1 for a missing or closed device, and when midiInGetID fails.
-        If midiInDev Is Nothing OrElse True <> midiInDev.Connected Then Return -1
+        ' Returns NoDevice (-1) for a missing or closed device, and when midiInGetID fails.
+        If midiInDev Is Nothing OrElse True <> midiInDev.Connected Then Return NoDevice
 
         If NativeMethods.midiInGetID(midiInDev.Handle, devId) = MMRESULT.NOERROR Then
             Return CInt(devId)
         End If
 
-        Return -1
+        Return NoDevice
     End Function
     Public Function GetSystemOutputDeviceId(ByVal midiOutDev As MidiOutputDevice) As Integer
         Dim devId As UInteger
-        If midiOutDev Is Nothing OrElse True <> midiOutDev.Connected Then Return -1
+        If midiOutDev Is Nothing OrElse True <> midiOutDev.Connected Then Return NoDevice
 
         If NativeMethods.midiOutGetID(midiOutDev.Handle, devId) = MMRESULT.NOERROR Then
             Return CInt(devId)
         End If
 
-        Return -1
+        Return NoDevice
     End Function
     Public Function GetInputErrorString(ByVal mmError As Integer) As String
         Dim sb As New StringBuilder(MAXERRORLENGTH)
@@ -146,23 +146,23 @@ Public Module SystemInfo
     Public Function SearchInDevId(ByVal input As String) As Integer
         If input Is Nothing Then Throw New ArgumentNullException("input")
         Dim names = MidiInputDevNames
-        If names Is Nothing Then Return -1
+        If names Is Nothing Then Return NoDevice
         For Each n As String In names
             ' Case-insensitive substring match, where the first matching name wins, so "usb" finds
             ' "USB MIDI Out". An empty input matches the first name, and with identical names
             ' IndexOf returns the first index.
             If n.ToUpperInvariant().Contains(input.ToUpperInvariant()) Then Return names.IndexOf(n)
         Next
-        Return -1
+        Return NoDevice
     End Function
     Public Function SearchOutDevId(ByVal input As String) As Integer
         If input Is Nothing Then Throw New ArgumentNullException("input")
         Dim names = MidiOutputDevNames
-        If names Is Nothing Then Return -1
+        If names Is Nothing Then Return NoDevice
         For Each n As String In names
             If n.ToUpperInvariant().Contains(input.ToUpperInvariant()) Then Return names.IndexOf(n)
         Next
-        Return -1
+        Return NoDevice
     End Function
     Public Function IsValidInDevId(ByVal devId As Integer) As Boolean
         ' Valid ids run from 0 to count minus 1. With 3 devices, 0 to 2 pass and 3 fails. With no
@@ -198,14 +198,14 @@ Public Module SystemInfo
             If HexChars.ToList.Contains(chr) = False Then Return Nothing
         Next
         Dim rslt As Collections.Generic.List(Of Byte) = New List(Of Byte)
-        Dim stk As Queue(Of Char) = New Queue(Of Char)(cdata.ToCharArray)
+        Dim digits As Queue(Of Char) = New Queue(Of Char)(cdata.ToCharArray)
 
         ' Two characters are taken per pass. The even-length check above keeps the second Dequeue
         ' from running on an empty queue.
-        While stk.Count > 0
+        While digits.Count > 0
             Dim str As String = String.Empty
-            str &= CStr(stk.Dequeue)
-            str &= CStr(stk.Dequeue)
+            str &= CStr(digits.Dequeue)
+            str &= CStr(digits.Dequeue)
             rslt.Add(Byte.Parse(str, Globalization.NumberStyles.HexNumber, My.Application.UICulture.NumberFormat))
         End While
         Return rslt.ToArray()

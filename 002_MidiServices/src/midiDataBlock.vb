@@ -13,7 +13,7 @@ Friend NotInheritable Class midiDataBlock
     ''' memory is not zeroed.
     ''' </summary>
     Sub New()
-        MyBase.SetHandle(Marshal.AllocHGlobal(4096))
+        MyBase.SetHandle(Marshal.AllocHGlobal(SystemInfo.BufferSize))
     End Sub
     Sub New(data As Byte())
         If data Is Nothing Then

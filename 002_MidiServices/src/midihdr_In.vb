@@ -9,21 +9,21 @@ Imports System.Security
 ''' <remarks></remarks>
 Friend NotInheritable Class midihdr_In
     Inherits CriticalHandleZeroOrMinusOneIsInvalid
-    Dim UnprepareCallbak As HeaderCallbackProc
+    Dim UnprepareProc As HeaderCallbackProc
     Dim SysexHandle As midiDataBlock
     ''' <summary>
     ''' Allocates the header and a 4096-byte data block, and points the header at the block. cb is
     ''' kept so the header can be unprepared before its memory is freed.
     ''' </summary>
     Sub New(cb As HeaderCallbackProc)
-        UnprepareCallbak = cb
+        UnprepareProc = cb
         Me.SetHandle(Marshal.AllocHGlobal(SystemInfo.HeaderSize))
         SysexHandle = New midiDataBlock()
         Dim header As MIDIHDR = New MIDIHDR()
         header.lpData = SysexHandle.DataPtr
-        ' Must equal the 4096 bytes allocated by the parameterless midiDataBlock constructor,
+        ' Must equal the BufferSize (4096) bytes allocated by the parameterless midiDataBlock constructor,
         ' because the driver writes up to this length.
-        header.BufferLength = 4096
+        header.BufferLength = SystemInfo.BufferSize
         header.BytesRecorded = 0
         header.dwUser = Nothing
         header.flags = HEADERFLAG.NONE
@@ -35,14 +35,14 @@ Friend NotInheritable Class midihdr_In
     ''' for example, 6 recorded bytes give a 6-element array.
     ''' </summary>
     Public Function GetBytes() As Byte()
-        Dim media As MIDIHDR = CType(Marshal.PtrToStructure(handle, SystemInfo.HeaderType), MIDIHDR)
-        Dim class_intReturnSize As Int32 = media.BytesRecorded
-        If class_intReturnSize < 1 Then
+        Dim header As MIDIHDR = CType(Marshal.PtrToStructure(handle, SystemInfo.HeaderType), MIDIHDR)
+        Dim bytesRecorded As Int32 = header.BytesRecorded
+        If bytesRecorded < 1 Then
             Return Nothing
         End If
-        Dim foo As Byte() = New Byte(class_intReturnSize - 1) {}
-        Marshal.Copy(SysexHandle.DataPtr, foo, 0, foo.Length)
-        Return foo
+        Dim data As Byte() = New Byte(bytesRecorded - 1) {}
+        Marshal.Copy(SysexHandle.DataPtr, data, 0, data.Length)
+        Return data
     End Function
     Friend ReadOnly Property HeaderPointer() As IntPtr
         Get
@@ -52,7 +52,7 @@ Friend NotInheritable Class midihdr_In
     Protected Overrides Function ReleaseHandle() As Boolean
         ' The header must be unprepared before either block is freed. If unprepare fails, nothing
         ' is freed and False is returned.
-        If UnprepareCallbak.Invoke(Me) = MMRESULT.MMSYSERR_NOERROR Then
+        If UnprepareProc.Invoke(Me) = MMRESULT.MMSYSERR_NOERROR Then
             SysexHandle.Dispose()
             Marshal.FreeHGlobal(handle)
             MyBase.SetHandle(IntPtr.Zero)
