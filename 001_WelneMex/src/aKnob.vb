@@ -54,7 +54,7 @@ Public Class aKnob
     Dim _currentLabel As String = ""
 
     '--------------------------------Local properties ------------------------
-    Dim _height, _width As Integer
+    Dim _height As Integer
 
 
     '--------------------------fucntional Properties--------------------------
@@ -473,15 +473,15 @@ Public Class aKnob
 
 #End Region
 
-    Dim _doubleclickToReset As Boolean = False
+    Dim _resetOnShiftClick As Boolean = False
 
 
     <Category("aKnobControl General"), Description("Set Value to the Default Reset Value on Shift clicking")> Property ResetOnShiftClick As Boolean
         Get
-            Return _doubleclickToReset
+            Return _resetOnShiftClick
         End Get
         Set(value As Boolean)
-            _doubleclickToReset = value
+            _resetOnShiftClick = value
         End Set
     End Property
 
@@ -922,7 +922,7 @@ Public Class aKnob
         Return a
     End Function
 
-    Private Sub UserControl1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub aKnob_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Timer handlers are attached once, when the control loads. The label timer raises its
         ' handler on the control's thread.
         AddHandler _dTimer.Elapsed, AddressOf resetLabel
@@ -1486,8 +1486,8 @@ Public Class aKnob
     ''' No Handles clause; it is reached only through a Shift click below, and it resets only when
     ''' ResetOnShiftClick is on.
     ''' </summary>
-    Private Sub aKnob_DoubleClick(sender As Object, e As EventArgs)
-        If _doubleclickToReset Then
+    Private Sub shiftClickReset(sender As Object, e As EventArgs)
+        If _resetOnShiftClick Then
             _value = _resetValue
             Me.Invalidate()
             RaiseEvent valueChanged(Me, _value)
@@ -1502,7 +1502,7 @@ Public Class aKnob
     ''' </summary>
     Private Sub aKnob_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseClick, Me.MouseDoubleClick
         If (Control.ModifierKeys And Keys.Shift) <> 0 Then
-            aKnob_DoubleClick(sender, e)
+            shiftClickReset(sender, e)
             Exit Sub
         End If
 
