@@ -1,6 +1,5 @@
 Partial Class frmMain
     Inherits System.Windows.Forms.Form
-
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
@@ -1636,4 +1635,114 @@ Partial Class frmMain
     End Sub
     Friend WithEvents DrumMapsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents HelpTextToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents cMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mEdit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mDelete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutPAPalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLoadfromFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents cmbbank As System.Windows.Forms.ComboBox
+    Friend WithEvents btnLoadBank As System.Windows.Forms.Button
+    Friend WithEvents lblbank As System.Windows.Forms.Label
+    Friend WithEvents btnBankNew As System.Windows.Forms.Button
+    Friend WithEvents footer As System.Windows.Forms.Panel
+    Friend WithEvents lblPatch As System.Windows.Forms.Label
+    Friend WithEvents btnCancelEdit As System.Windows.Forms.Button
+    Friend WithEvents CutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CopyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SwapToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PasteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SaveSnapshotToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnsave As System.Windows.Forms.Button
+    Friend WithEvents btnbDump As System.Windows.Forms.Button
+    Friend WithEvents btnbSend As System.Windows.Forms.Button
+    Friend WithEvents bprogress As System.Windows.Forms.ProgressBar
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents bnkdel As System.Windows.Forms.Button
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents brandom As Button
+    Friend WithEvents pcontainer As Panel
+    Friend WithEvents cbxbuffer As CheckBox
+    Friend WithEvents cbxrename As CheckBox
+    Friend WithEvents CbxWrite As CheckBox
+    Friend WithEvents Label5 As Label
+    Friend WithEvents Label4 As Label
+    Friend WithEvents FLP As FlowLayoutPanel
+    Friend WithEvents uRandom As CheckBox
+    Friend WithEvents arpOff As CheckBox
+    Friend WithEvents GenerateRandomPatchToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents EditPatchToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents header As System.Windows.Forms.Panel
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox2 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox3 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox4 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox5 As System.Windows.Forms.CheckBox
+
+    Friend WithEvents cmbCat As System.Windows.Forms.ComboBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents cbxEditorMode As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox6 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox7 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox8 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox9 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox10 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents ltop As System.Windows.Forms.Label
+    Friend WithEvents lediting As System.Windows.Forms.Label
+    Friend WithEvents ldemo As System.Windows.Forms.Label
+    Friend WithEvents CheckForUpdatesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenBankFolderToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SavePatchToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents browser As System.Windows.Forms.SplitContainer
+    Friend WithEvents FLB As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents CheckBox11 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox12 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox13 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox16 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox17 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox18 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox19 As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbBrowser As System.Windows.Forms.ComboBox
+    Friend WithEvents tFind As System.Windows.Forms.TextBox
+    Friend WithEvents laballist As System.Windows.Forms.Label
+    Friend WithEvents cmbKind As System.Windows.Forms.ComboBox
+    Friend WithEvents btnBrowse As System.Windows.Forms.Button
+    Friend WithEvents FlickerButton1 As FlickerButton
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents ViewToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BrowserToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LearnTriggerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents NewTrigerMappingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LoadTriggerMappingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveTriggerMappingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ClearTriggerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NewBankToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveBankToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents RequestDumpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SendBankToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PatchCenterToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents SharePatchToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CategoryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents rMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents UseAdvancedRandomizerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+
 End Class
