@@ -26,7 +26,7 @@ Imports System.Windows.Forms
 
     Public Property Sysex As MidiMsg
 
-    Private _button
+    Private _button As Button
     Private Property _label As String = ""
     Private _blinkcount As Integer = 1
 
@@ -39,7 +39,7 @@ Imports System.Windows.Forms
     Public Sub New()
         Sysex = New MidiMsg()
         _button = New Button
-        With CType(_button, Button)
+        With _button
             .AutoSize = False
             .ForeColor = PadForeColor
             .BackColor = PadBackColor
@@ -175,7 +175,7 @@ Imports System.Windows.Forms
         ' The label is built from Position, not from index.
         _label = getLabel(Position)
 
-        With CType(_button, Button)
+        With _button
             .Text = _label
             .Refresh()
         End With
@@ -265,7 +265,7 @@ Imports System.Windows.Forms
         End Get
         Set(value As Boolean)
             _selected = value
-            CType(_button, Button).Refresh()
+            _button.Refresh()
         End Set
     End Property
 
@@ -305,7 +305,7 @@ Imports System.Windows.Forms
         ' Each tick runs on the button's thread, where its colours may be changed.
         tmr.SynchronizingObject = _button
         tmr.Interval = 100
-        With CType(_button, Button)
+        With _button
             .BackColor = Color.White
             .ForeColor = Color.Black
         End With
@@ -316,7 +316,7 @@ Imports System.Windows.Forms
 
         Dim tmr As Timers.Timer = sender
 
-        With CType(_button, Button)
+        With _button
             .BackColor = PadBackColor
             .ForeColor = PadForeColor
         End With
@@ -329,7 +329,7 @@ Imports System.Windows.Forms
             tmr.Dispose()
         Else
             If _blinkcount Mod 2 = 0 Then
-                With CType(_button, Button)
+                With _button
                     .BackColor = Color.White
                     .ForeColor = Color.Black
                 End With
@@ -340,7 +340,7 @@ Imports System.Windows.Forms
 
 
     Public Sub setDimension(width As Integer, height As Integer)
-        With CType(_button, Button)
+        With _button
             .Width = width
             .Height = height
         End With
@@ -357,7 +357,7 @@ Imports System.Windows.Forms
 
         data(134) = i
         fromSyx(data)
-        CType(_button, Button).Refresh()
+        _button.Refresh()
     End Sub
 
     Public Function clone() As Patch
@@ -370,7 +370,7 @@ Imports System.Windows.Forms
         ' it was.
         p.Sysex = Pulse.SetPosition(index - 1, m.LongMessage("Sysex", Sysex.getLongMessageData.Clone))
 
-        CType(p._button, Button).Text = Label
+        p._button.Text = Label
         Return p
     End Function
 
@@ -410,7 +410,7 @@ Imports System.Windows.Forms
             ' Code to dispose the managed resources of the class
             If disposing Then
                 ' Dispose sub-objects in here
-                CType(_button, Button).Dispose()
+                _button.Dispose()
             End If
         Catch e As Exception
             ' Error handling. Handle any application defined exceptions here.
@@ -458,7 +458,7 @@ Imports System.Windows.Forms
                 PadForeColor = Color.Black
                 PadBackColor = Color.Thistle()
         End Select
-        With CType(_button, Button)
+        With _button
             .ForeColor = PadForeColor
             .BackColor = PadBackColor
         End With

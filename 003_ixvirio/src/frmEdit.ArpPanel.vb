@@ -8,8 +8,6 @@ Partial Public Class frmEdit
     End Sub
 
     
-#Region " Section 3  - User Patches Functions "
-
     Private Sub FlickerButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FlickerButton2.Click
         closeArpPanel()
     End Sub
@@ -21,8 +19,6 @@ Partial Public Class frmEdit
         section2.Visible = False
         Section1.Visible = True
     End Sub
-
-#End Region
 
     ''' <summary>
     ''' Each click flips the loader's visibility. Left is reset to 0 every time, so the panel

@@ -1,6 +1,5 @@
 Imports System.IO
 Imports WelneMex
-Imports ixvirio.RGS.Resource
 Imports MidiServices
 Partial Public Class frmEdit
     Inherits System.Windows.Forms.Form

@@ -900,10 +900,6 @@ Partial Public Class frmMain
 
     End Sub
 
-#Region "browser"
-
-#End Region
-
 #Region "BrowserFunctions"
     Sub PopulateBrowser()
         SetPanels()

@@ -1,7 +1,5 @@
 Partial Class frmMain
     Inherits System.Windows.Forms.Form
-#Region "Windows Form Designer generated code "
-#End Region
 
     ''' <summary>
     ''' NONE is 0, so a field of this type that was never assigned reads as no edit in progress.

@@ -1,9 +1,7 @@
-Imports aknob.Controls
 Imports System.Threading.Thread
 Imports System
 Imports ixvirio.mMisc
 Imports ixvirio.MidiHelpers
-Imports Midi
 Imports MidiServices
 
 
