@@ -47,7 +47,7 @@ Public Class frmSyxDump
         StopSyxRecording()
     End Sub
 
-    Public Sub processQueue()
+    Public Sub processQueue(ByVal sender As Object, ByVal e As Timers.ElapsedEventArgs)
 
 
         ' At most one queued request goes out per tick, and only after the previous dump reopened
