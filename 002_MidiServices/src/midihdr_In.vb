@@ -21,7 +21,7 @@ Friend NotInheritable Class midihdr_In
         SysexHandle = New midiDataBlock()
         Dim header As MIDIHDR = New MIDIHDR()
         header.lpData = SysexHandle.DataPtr
-        ' Must equal the BufferSize (4096) bytes allocated by the parameterless midiDataBlock constructor,
+        ' Must equal the BufferSize bytes allocated by the parameterless midiDataBlock constructor,
         ' because the driver writes up to this length.
         header.BufferLength = SystemInfo.BufferSize
         header.BytesRecorded = 0
