@@ -351,7 +351,7 @@ Partial Public Class frmMain
 
         ' Files are sorted by name to fix slot order. Only the first 499 are loaded, numbered from
         ' 1; slots past the file count are not touched here.
-        Dim filelist As List(Of String) = IO.Directory.EnumerateFiles(appRoot & "\Banks\" & cmbbank.Items(cmbbank.SelectedIndex)).ToList
+        Dim filelist As List(Of String) = IO.Directory.EnumerateFiles(appRoot & "\Banks\" & cmbbank.Items(cmbbank.SelectedIndex), "*.syx").ToList
         Dim i As Integer = 0
         setProg(i)
         filelist.Sort()

@@ -5,6 +5,7 @@ Public Class BankTests
     Public Sub AnotherBankLoadsFromTheListAndReLoadRestoresIt()
         Ui.Run(Sub()
                    Dim f = App.Main()
+                   File.WriteAllText(Path.Combine(App.Banks, "Beta", "notes.txt"), "notes!")
                    App.Fresh("Beta")
                    Assert.Equal({"ZAP FX", "KEYS ONE", "INIT"}, App.Pads().Take(3).Select(Function(x) Trim(x.Name)).ToArray())
                    Assert.Equal("Beta Bank", f.lblbank.Text)
