@@ -840,7 +840,7 @@ Partial Public Class frmEdit
     Public Sub populateArps(source As String)
         larp.Items.Clear()
         Dim BANKS As New DirectoryInfo(source)
-        Dim Arps() As System.IO.FileInfo = BANKS.GetFiles()
+        Dim Arps() As System.IO.FileInfo = BANKS.GetFiles(If(source = ARPDIR, "*.arp", "*.syx"))
         For Each fl As IO.FileInfo In Arps
             larp.Items.Add(fl.Name)
 

@@ -172,7 +172,10 @@ Public Class EditorTests
                    File.WriteAllBytes(Path.Combine(mMisc.ARPDIR, "ARPY.arp"), arp)
                    e.ArpLoad.PerformClick()
                    Assert.True(e.arpLoader.Visible)
-                   e.cmbArps.SelectedIndex = 1
+                   File.WriteAllText(Path.Combine(App.Banks, "Beta", "notes.txt"), "notes!")
+                   e.cmbArps.SelectedItem = "Beta"
+                   Assert.Equal(Directory.GetFiles(Path.Combine(App.Banks, "Beta"), "*.syx").Select(Function(x) Path.GetFileName(x)).OrderBy(Function(x) x),
+                                e.larp.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).OrderBy(Function(x) x))
                    e.cmbArps.SelectedIndex = 0
                    Dim item = e.larp.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "ARPY.arp")
                    item.Selected = True
