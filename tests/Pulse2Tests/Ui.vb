@@ -118,12 +118,13 @@ Public Module Ui
     End Sub
 
     Private Sub AnswerOpenDialogs()
-        handled.RemoveWhere(Function(f) Not f.Visible)
-        seen.RemoveWhere(Function(f) Not f.Visible)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Modal OrElse handled.Contains(f) OrElse Not f.Visible Then Continue For
             ' A dialog is answered on the tick after it is first seen, once it takes input.
-            If seen.Add(f) Then Continue For
+            If seen.Add(f) Then
+                AddHandler f.VisibleChanged, AddressOf Forget
+                Continue For
+            End If
             handled.Add(f)
             Dim a As Object = If(answers.Count > 0, answers.Dequeue(), Nothing)
             Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
@@ -148,6 +149,19 @@ Public Module Ui
             ' The 3 s count from the end of the answer: a form's answer may pump for longer.
             answeredAt(f) = Date.Now
         Next
+    End Sub
+
+    ''' <summary>
+    ''' A dialog that hides is forgotten at once, whatever the timing of the ticks, so that the
+    ''' same form shown again is answered again.
+    ''' </summary>
+    Private Sub Forget(sender As Object, e As EventArgs)
+        Dim f = CType(sender, Form)
+        If f.Visible Then Return
+        RemoveHandler f.VisibleChanged, AddressOf Forget
+        handled.Remove(f)
+        seen.Remove(f)
+        answeredAt.Remove(f)
     End Sub
 
     Public Function AllControls(c As Control) As IEnumerable(Of Control)
